@@ -734,4 +734,9 @@ Partial Module Hedar
         ' Addresses of 240 or more match no branch, so 0 is returned.
         ComCh = Comcmd
     End Function
+
+    ' Called on each refresh of the main window's channel tab; the item views are built by
+    ' ItemDisplay1/ItemDisplay3 and SubDisp_Set, so no group view is left for it to build.
+    Public Sub MakeGroupView(ByVal mode As Integer)
+    End Sub
 End Module

@@ -29,7 +29,9 @@ Partial Module Hedar
     Public Const MAILEVTINDEXMAX As Short = 23
     Public Const MAINDATAGRIDCOLUMNMAX As Short = 15
     '-----------< 通信 >---------------
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Integer
+    Public Function timeGetTime() As Integer
+        Return Environment.TickCount
+    End Function
 
     Public Const COMCH1 As Short = 1          '通信CH1
     Public Const COMCH2 As Short = 2          '通信CH2
@@ -114,6 +116,8 @@ Partial Module Hedar
     Public Const ETX As Short = &H3S
     Public Const ACK As Short = &H6S
     Public Const NAK As Short = &H15S
+    Public Const vbAck As String = Chr(ACK)
+    Public Const vbNak As String = Chr(NAK)
     Public Const ESC As Short = &H1BS
 
     '通信エラーコード
@@ -421,6 +425,7 @@ Partial Module Hedar
     'V2比較用
     Public ReadNo As Short
     Public SetNo As Short
+    Public defdsp As Integer
 
     Public Opencount As Short
     '設定&読込中判定用フラグ

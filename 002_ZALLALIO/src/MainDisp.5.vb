@@ -56,7 +56,7 @@ Partial Public Class MainDisp
 
         ' Command address as four hex digits, zero padded: a CommandAdr of 131 gives "83" and then
         ' "0083". Right keeps only the low four digits of a larger value.
-        comend = Right("0000" & Hex(CommandAdr(Comadr)), 4)
+        comend = Strings.Right("0000" & Hex(CommandAdr(Comadr)), 4)
 
         '---< COM開始 CT >---------------------------------------------
         STDCom.EventsCheck = True '--< 2016.11.15 COMメモリ張り付き漏電対策 >--

@@ -97,6 +97,7 @@ Partial Public Class MainDisp
     Public LblTs() As Label
     Public BGraph() As BarGraph
     Public BGraph2() As BarGraph2
+    Private i As Integer
 
     '// Number of Grid Column
 
