@@ -425,6 +425,17 @@ ErrS:
 
     End Function
 
+    ' Closing a start dialog without choosing asks whether to exit, as SubDisp_Device's FormClosing
+    ' does: Yes ends the program, No keeps the dialog open.
+    Sub AskExit(ByVal e As FormClosingEventArgs)
+        Beep()
+        If MsgBox(My.Resources.msg042, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.msg043) = vbYes Then
+            End
+        Else
+            e.Cancel = True
+        End If
+    End Sub
+
 
     Function Sendcomm(ByVal stAdr As String, ByVal Subadr As String, ByVal Commod As String, _
                 ByVal CommNo As String, ByVal Commdata As String, ByVal retn As Integer) As String

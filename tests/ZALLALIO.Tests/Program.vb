@@ -2,6 +2,16 @@
 ' test starts this assembly as a child process with a scenario name and checks what it left.
 Module Program
     Function Main(ByVal args() As String) As Integer
+        If args.Length > 0 AndAlso args(0) = "exit" Then
+            ' A first start with the units of SHINKOCOMM_UNITS, then File > Exit answered Yes: End
+            ' ends the process with code 0. Coming back here means it did not end.
+            RunSta(Sub()
+                       Using Watch(Function(f) StartupTests.FirstStart(f, False, Nothing))
+                           RunMain(Sub() ZALLALIO.My.MyProject.Forms.MainDisp.Menu_Exit.PerformClick())
+                       End Using
+                   End Sub)
+            Return 1
+        End If
         Return 0
     End Function
 End Module
