@@ -19,11 +19,7 @@ Public Class SubDisp_Com
         ' From the menu, while measuring, Cancel is captioned as SubDisp_Device's and the demo mode
         ' stays as it is: it is chosen only at the start.
         ChkDemo.Enabled = Not MainDisp.Timer1.Enabled
-        If MainDisp.Timer1.Enabled Then
-            BtnCancel.Text = My.Resources.msg493
-        Else
-            BtnCancel.Text = My.Resources.msg043
-        End If
+        BtnCancel.Text = If(MainDisp.Timer1.Enabled, My.Resources.msg493, My.Resources.msg043)
     End Sub
 
     Private Sub MyBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click, BtnCancel.Click

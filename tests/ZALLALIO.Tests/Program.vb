@@ -6,7 +6,7 @@ Module Program
             ' A first start with the units of SHINKOCOMM_UNITS, then File > Exit answered Yes: End
             ' ends the process with code 0. Coming back here means it did not end.
             RunSta(Sub()
-                       Using Watch(Function(f) StartupTests.FirstStart(f, False, Nothing))
+                       Using Watch(Function(f) StartupTests.Answer(f, False, Nothing))
                            RunMain(Sub() ZALLALIO.My.MyProject.Forms.MainDisp.Menu_Exit.PerformClick())
                        End Using
                    End Sub)

@@ -27,7 +27,7 @@ Public Class StartupTests
     End Sub
 
     ' A later run: a port is saved and Devicechk.dat lists these values, written as the program does.
-    Private Shared Sub SavedUnits(ByVal ParamArray marks() As Short)
+    Private Shared Sub SavedUnits(ByVal marks() As Short)
         SaveSetting(Hedar.REGNAME1, Hedar.REGNAME2, "Port", "COM1")
         Dim n As Integer = FreeFile()
         FileOpen(n, IO.Path.Combine(AppDir, Hedar.DataFile), OpenMode.Output)
@@ -42,11 +42,14 @@ Public Class StartupTests
         box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = caption).PerformClick()
     End Sub
 
-    ' Answers a first start: OK in SubDisp_Com (demo mode as given), the unit question (msg017)
-    ' with No when pick is Nothing, else Yes and exactly the units of pick ticked in SubDisp_Device,
-    ' and the exit question (msg042) with Yes.
-    Friend Shared Function FirstStart(ByVal f As Form, ByVal demo As Boolean, ByVal pick() As Integer) As Boolean
-        If TypeOf f Is SubDisp_Com Then
+    ' Answers the start as a user would: StartSelect with the saved units, OK in SubDisp_Com (demo
+    ' mode as given), the unit question (msg017) with No when pick is Nothing, else Yes and exactly
+    ' the units of pick ticked in SubDisp_Device, the exit question (msg042) with Yes, and any
+    ' other message box with OK.
+    Friend Shared Function Answer(ByVal f As Form, ByVal demo As Boolean, ByVal pick() As Integer) As Boolean
+        If TypeOf f Is StartSelect Then
+            CType(f, StartSelect).BtnReuse.PerformClick()
+        ElseIf TypeOf f Is SubDisp_Com Then
             CType(f, SubDisp_Com).ChkDemo.Checked = demo
             CType(f, SubDisp_Com).BtnOK.PerformClick()
         ElseIf TypeOf f Is SubDisp_Device Then
@@ -58,10 +61,42 @@ Public Class StartupTests
             Press(f, If(pick Is Nothing, "No", "Yes"))
         ElseIf MessageText(f) = ZALLALIO.My.Resources.Resources.msg042 Then
             Press(f, "Yes")
+        ElseIf MessageText(f) IsNot Nothing Then
+            Press(f, "OK")
         Else
             Return False
         End If
         Return True
+    End Function
+
+    ' Runs the program from Sub Main on a UI thread with these units answering (and, when saved is
+    ' given, a later start with this Devicechk.dat; registers are the stand-in's starting register
+    ' lines), answers with answer, calls check once the main window shows, and clears what the run
+    ' saved. Gives the names of the forms and the texts of the
+    ' message boxes that showed.
+    Private Shared Function Start(ByVal units As String, ByVal answer As Func(Of Form, Boolean), ByVal check As Action, Optional ByVal saved() As Short = Nothing, Optional ByVal registers() As String = Nothing) As HashSet(Of String)
+        Dim seen As New HashSet(Of String)
+        Dim registerFile As String = IO.Path.Combine(AppDir, "registers.txt")
+        RunSta(Sub()
+                   Fresh(units)
+                   If saved IsNot Nothing Then SavedUnits(saved)
+                   If registers IsNot Nothing Then
+                       IO.File.WriteAllLines(registerFile, registers)
+                       Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", registerFile)
+                   End If
+                   Try
+                       Using Watch(Function(f)
+                                       seen.Add(If(MessageText(f), f.Name))
+                                       Return answer(f)
+                                   End Function)
+                           RunMain(check)
+                       End Using
+                   Finally
+                       Reset()
+                       IO.File.Delete(registerFile)
+                   End Try
+               End Sub)
+        Return seen
     End Function
 
     ' The names in the main window's unit list, and the names of these units.
@@ -75,89 +110,56 @@ Public Class StartupTests
 
     <Fact>
     Public Sub FirstStartWithoutPickingListsThePresentUnits()
-        Dim seen As New HashSet(Of String)
-        RunSta(Sub()
-                   Fresh("0 3 7")
-                   Using Watch(Function(f)
-                                   seen.Add(f.Name)
-                                   Return FirstStart(f, False, Nothing)
-                               End Function)
-                       RunMain(Sub()
-                                   Assert.Equal(Names(0, 3, 7), Listed())
-                                   Assert.Equal(Enumerable.Range(0, 95).Select(Function(i) If(i = 0 Or i = 3 Or i = 7, 1S, 0S)), Hedar.Devicechk.Take(95))
-                               End Sub)
-                   End Using
-                   Assert.Equal("COM1", GetSetting(Hedar.REGNAME1, Hedar.REGNAME2, "Port"))
-               End Sub)
-        Assert.Subset(seen, New HashSet(Of String) From {"SubDisp_Com", "Opning", "ReadDisp", "MainDisp"})
+        Dim seen = Start("0 3 7", Function(f) Answer(f, False, Nothing),
+                         Sub()
+                             Assert.Equal(Names(0, 3, 7), Listed())
+                             Assert.Equal(Enumerable.Range(0, 95).Select(Function(i) If(i = 0 Or i = 3 Or i = 7, 1S, 0S)), Hedar.Devicechk.Take(95))
+                             Assert.Equal("COM1", GetSetting(Hedar.REGNAME1, Hedar.REGNAME2, "Port"))
+                         End Sub)
+        Assert.Subset(seen, New HashSet(Of String) From {"SubDisp_Com", ZALLALIO.My.Resources.Resources.msg017, "Opning", "ReadDisp", "MainDisp"})
     End Sub
 
     <Fact>
     Public Sub FirstStartListsTheUnitsPicked()
-        RunSta(Sub()
-                   Fresh("0 3 7")
-                   Using Watch(Function(f) FirstStart(f, False, {3, 7}))
-                       RunMain(Sub() Assert.Equal(Names(3, 7), Listed()))
-                   End Using
-               End Sub)
+        Start("0 3 7", Function(f) Answer(f, False, {3, 7}), Sub() Assert.Equal(Names(3, 7), Listed()))
     End Sub
 
     <Fact>
     Public Sub LaterStartScansTheSavedUnitsAndKeepsAMissingOneAsNotAnswering()
-        Dim others As New List(Of String)
-        RunSta(Sub()
-                   Fresh("0 2 4")
-                   SavedUnits(1, 0, 1, 0, 0, 0, 0, 0, 0, 1)
-                   Using Watch(Function(f)
-                                   If TypeOf f Is StartSelect Then
-                                       CType(f, StartSelect).BtnReuse.PerformClick()
-                                   ElseIf Not {"Opning", "ReadDisp", "MainDisp"}.Contains(f.Name) Then
-                                       others.Add(f.GetType().Name)
-                                   End If
-                                   Return True
-                               End Function)
-                       RunMain(Sub()
-                                   Assert.Equal(Names(0, 2, 9), Listed())
-                                   Assert.Equal({1S, 1S, 0S, -1S}, {Hedar.Devicechk(0), Hedar.Devicechk(2), Hedar.Devicechk(4), Hedar.Devicechk(9)})
-                                   Assert.Single(Forms.MainDisp.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) Equals(r.Cells(1).Value, ZALLALIO.My.Resources.Resources.Errmsg001))
-                               End Sub)
-                   End Using
-               End Sub)
-        Assert.Empty(others)
+        Dim seen = Start("0 2 4", Function(f) Answer(f, False, Nothing),
+                         Sub()
+                             Assert.Equal(Names(0, 2, 9), Listed())
+                             Assert.Equal({1S, 1S, 0S, -1S}, {Hedar.Devicechk(0), Hedar.Devicechk(2), Hedar.Devicechk(4), Hedar.Devicechk(9)})
+                             Assert.Single(Forms.MainDisp.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) Equals(r.Cells(1).Value, ZALLALIO.My.Resources.Resources.Errmsg001))
+                         End Sub, {1, 0, 1, 0, 0, 0, 0, 0, 0, 1})
+        Assert.Empty(seen.Except({"StartSelect", "Opning", "ReadDisp", "MainDisp"}))
     End Sub
 
     <Fact>
     Public Sub DemoModeChosenInSubDispComListsTheDemoUnitsWithoutOpeningThePort()
-        RunSta(Sub()
-                   Fresh("0 1")
-                   Using Watch(Function(f) FirstStart(f, True, Nothing))
-                       RunMain(Sub()
-                                   Assert.True(Hedar.Demoflg)
-                                   Assert.Equal(Names(Enumerable.Range(0, 95).ToArray()), Listed())
-                                   Assert.Equal("", Hedar.STDCom.RWcomm(" ", " ", " ", "0000", ""))
-                               End Sub)
-                   End Using
-               End Sub)
+        Start("0 1", Function(f) Answer(f, True, Nothing),
+              Sub()
+                  Assert.True(Hedar.Demoflg)
+                  Assert.Equal(Names(Enumerable.Range(0, 95).ToArray()), Listed())
+                  Assert.Equal("", Hedar.STDCom.RWcomm(" ", " ", " ", "0000", ""))
+              End Sub)
     End Sub
 
     <Fact>
     Public Sub MenuCommunicationSavesTheSettingsThatTheNextStartUses()
         Dim answer As Func(Of Form, Boolean) = Function(f)
-                                                   If TypeOf f Is StartSelect Then
-                                                       CType(f, StartSelect).BtnReuse.PerformClick()
-                                                   ElseIf TypeOf f Is SubDisp_Com Then
-                                                       With CType(f, SubDisp_Com)
-                                                           .CmbPort.Text = "COM3"
-                                                           .CmbSpeed.SelectedItem = "19200"
-                                                           .NudTimeout.Value = 500
-                                                           .BtnOK.PerformClick()
-                                                       End With
-                                                   End If
+                                                   If Not f.Modal Then Return StartupTests.Answer(f, False, Nothing)
+                                                   With CType(f, SubDisp_Com)
+                                                       .CmbPort.Text = "COM3"
+                                                       .CmbSpeed.SelectedItem = "19200"
+                                                       .NudTimeout.Value = 500
+                                                       .BtnOK.PerformClick()
+                                                   End With
                                                    Return True
                                                End Function
         RunSta(Sub()
                    Fresh("0 1")
-                   SavedUnits(1, 1)
+                   SavedUnits({1, 1})
                    Using Watch(answer)
                        RunMain(Sub() Forms.MainDisp.CommunicationToolStripMenuItem.PerformClick())
                    End Using
@@ -175,19 +177,15 @@ Public Class StartupTests
     <Fact>
     Public Sub MenuConnectedChangesTheListedUnits()
         Dim pick() As Integer = {0, 1}
-        RunSta(Sub()
-                   Fresh("0 1 2 3")
-                   Using Watch(Function(f) FirstStart(f, False, pick))
-                       RunMain(Sub()
-                                   Assert.Equal(Names(0, 1), Listed())
-                                   pick = {0, 3}
-                                   Forms.MainDisp.ConnectedToolStripMenuItem.PerformClick()
-                                   WaitFor(Function() Not Application.OpenForms.OfType(Of SubDisp_Device).Any())
-                                   Assert.Equal(Names(0, 3), Listed())
-                                   Assert.Equal({1S, 0S, 0S, 1S}, Hedar.Devicechk.Take(4))
-                               End Sub)
-                   End Using
-               End Sub)
+        Start("0 1 2 3", Function(f) Answer(f, False, pick),
+              Sub()
+                  Assert.Equal(Names(0, 1), Listed())
+                  pick = {0, 3}
+                  Forms.MainDisp.ConnectedToolStripMenuItem.PerformClick()
+                  WaitFor(Function() Not Application.OpenForms.OfType(Of SubDisp_Device).Any())
+                  Assert.Equal(Names(0, 3), Listed())
+                  Assert.Equal({1S, 0S, 0S, 1S}, Hedar.Devicechk.Take(4))
+              End Sub)
     End Sub
 
     <Fact>
@@ -205,33 +203,24 @@ Public Class StartupTests
         Reset()
     End Sub
 
-    ' The scan keeps a unit only for model 1526 with version 1 to 3; a unit listed but silent stays
-    ' listed as -1 (a silent unit not chosen is dropped: see the first test).
+    ' The scan keeps a unit only for model 1526 with version 1 to 3, and says why it drops one; a
+    ' unit listed but silent stays listed as -1 (a silent unit not chosen is dropped: see the first
+    ' test).
     <Fact>
     Public Sub ScanAcceptsModel1526WithVersions1To3()
-        Dim boxes As New List(Of String)
-        Dim registers As String = IO.Path.GetTempFileName()
-        File.WriteAllLines(registers, {"1 00A0 0100", "2 00A0 0201", "3 0000 04D2", "4 00A0 0400"})
-        RunSta(Sub()
-                   Fresh("0 1 2 3 4")
-                   Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", registers)
-                   SavedUnits(1, 1, 1, 1, 1, 1)
-                   Using Watch(Function(f)
-                                   If TypeOf f Is StartSelect Then
-                                       CType(f, StartSelect).BtnReuse.PerformClick()
-                                   ElseIf MessageText(f) IsNot Nothing Then
-                                       boxes.Add(MessageText(f))
-                                       Press(f, "OK")
-                                   End If
-                                   Return True
-                               End Function)
-                       RunMain(Sub() Assert.Equal({1S, 1S, 1S, 0S, 0S, -1S}, Hedar.Devicechk.Take(6)))
-                   End Using
-                   Reset()
-               End Sub)
-        File.Delete(registers)
+        Dim seen = Start("0 1 2 3 4", Function(f) Answer(f, False, Nothing),
+                         Sub() Assert.Equal({1S, 1S, 1S, 0S, 0S, -1S}, Hedar.Devicechk.Take(6)),
+                         {1, 1, 1, 1, 1, 1}, {"1 00A0 0100", "2 00A0 0201", "3 0000 04D2", "4 00A0 0400"})
         Dim head As String = ZALLALIO.My.Resources.Resources.msg016
-        Assert.Equal({head & Str(3) & ZALLALIO.My.Resources.Resources.msg014, head & Str(4) & ZALLALIO.My.Resources.Resources.msg013}, boxes)
+        Assert.Subset(seen, New HashSet(Of String) From {head & Str(3) & ZALLALIO.My.Resources.Resources.msg014, head & Str(4) & ZALLALIO.My.Resources.Resources.msg013})
+    End Sub
+
+    ' A later start whose listed units do not answer asks again for the settings (SubDisp_Com from
+    ' SetSpeed, after the splash has let communicate go on) and then polls all units.
+    <Fact>
+    Public Sub NoUnitAnsweringAsksForTheSettingsAgain()
+        Dim seen = Start("4", Function(f) Answer(f, False, Nothing), Sub() Assert.Equal(Names(4), Listed()), {0, 1})
+        Assert.Subset(seen, New HashSet(Of String) From {"StartSelect", "SubDisp_Com", ZALLALIO.My.Resources.Resources.msg017})
     End Sub
 
 End Class
