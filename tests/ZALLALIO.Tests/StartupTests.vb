@@ -9,21 +9,18 @@ Public Class StartupTests
     End Property
 
     ' A first run (or, with keepSaved, a new start that keeps the saved settings and files) with
-    ' the given units answering, and the globals a start leaves behind cleared. Mono starts a
-    ' Windows Forms timer only on a thread that already has a message queue, so a second UI thread
-    ' in the process pumps once before Watch starts its timer.
+    ' the given units answering, and the globals a start leaves behind cleared.
     Friend Shared Sub Fresh(ByVal units As String, Optional ByVal keepSaved As Boolean = False)
-        Application.DoEvents()
         If keepSaved Then
             Hedar.Demoflg = False
             Hedar.StepEnd = False
+            Array.Clear(Hedar.Devicechk, 0, Hedar.Devicechk.Length)
+            Hedar.AutoFlg = False
+            Hedar.WaitData = 0
         Else
             Reset()
         End If
         Environment.SetEnvironmentVariable("SHINKOCOMM_UNITS", units)
-        Array.Clear(Hedar.Devicechk, 0, Hedar.Devicechk.Length)
-        Hedar.AutoFlg = False
-        Hedar.WaitData = 0
     End Sub
 
     ' A later run: a port is saved and Devicechk.dat lists these values, written as the program does.
@@ -142,6 +139,15 @@ Public Class StartupTests
                   Assert.True(Hedar.Demoflg)
                   Assert.Equal(Names(Enumerable.Range(0, 95).ToArray()), Listed())
                   Assert.Equal("", Hedar.STDCom.RWcomm(" ", " ", " ", "0000", ""))
+                  ' The main window is laid out from its resx: tabs, grid, chart and menus.
+                  With Forms.MainDisp
+                      Assert.True(.ClientRectangle.Contains(.TabControl1.Bounds))
+                      Assert.True(.TabMain.ClientRectangle.Contains(.DataGridView1.Bounds))
+                      Assert.True(.DataGridView1.ClientSize.Height >= 20 * 19)
+                      Assert.Equal(New Size(700, 250), .PictureBox1.Size)
+                      Assert.NotEqual(.TabMain.Text, .TabChannel.Text)
+                      Assert.NotEmpty(.Menu_File.Text)
+                  End With
               End Sub)
     End Sub
 

@@ -12,11 +12,13 @@ Module Ui
     End Property
 
     ' Runs body on a new STA thread (the forms' default instances belong to it) and rethrows
-    ' what it throws.
+    ' what it throws. Mono starts a Windows Forms timer only on a thread that already has a
+    ' message queue, so the thread pumps once before body.
     Sub RunSta(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Try
+                                    Application.DoEvents()
                                     body()
                                 Catch ex As Exception
                                     failure = ex
@@ -106,6 +108,9 @@ Module Ui
         Hedar.Demoflg = False
         Hedar.monitorEnd = False
         Hedar.StepEnd = False
+        Array.Clear(Hedar.Devicechk, 0, Hedar.Devicechk.Length)
+        Hedar.AutoFlg = False
+        Hedar.WaitData = 0
     End Sub
 
 End Module
