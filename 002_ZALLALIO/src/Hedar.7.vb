@@ -260,8 +260,8 @@ Partial Module Hedar
             End If
         Else
             If (SetNo = 16) Then
-                ' Settings 16 and 65 get 2500 instead of Timeout. The value is set back at the
-                ' end.
+                ' Settings 16 and 81 (the input types) get 2500 instead of Timeout. The value is
+                ' set back at the end.
                 STDCom.TimeOut = 2500
             Else
                 STDCom.TimeOut = Timeout
@@ -277,7 +277,7 @@ Partial Module Hedar
                 End If
             End If
         Else
-            If (SetNo = 65) Then
+            If (SetNo = 16 Or SetNo = 81) Then
                 STDCom.TimeOut = 2500
             Else
                 STDCom.TimeOut = Timeout
@@ -395,8 +395,8 @@ Partial Module Hedar
                 Setdata_read1Com(SetDevNo, 97)
                 Setdata_read1Com(SetDevNo, 107)
         End Select
-        ' Returns the timeout to Timeout after the 2500 used for 16 and 65.
-        If (SetNo = 16 Or SetNo = 65) Then
+        ' Returns the timeout to Timeout after the 2500 used for 16 and 81.
+        If (SetNo = 16 Or SetNo = 81) Then
 
             STDCom.TimeOut = Timeout
 
@@ -546,5 +546,72 @@ Partial Module Hedar
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Leaves the allowed raw range of setting SetNo of unit DevNo in High_lim and Low_lim. The
+    ''' sensor-bound values take their range from Limitchk_sensorN, the output limits 23/24, 27/28
+    ''' and 88/89 take -5 to 105 (the bounds ScalReset writes), the manual outputs 42/107 take
+    ''' -5.0 to 105.0 %, the time 62 takes 00:00 to 99:59 in seconds, and every other setting the
+    ''' four-digit display range -1999 to 9999.
+    ''' </summary>
+    Public Sub Makeranges(ByVal DevNo As Short, ByVal SetNo As Short)
+        High_lim = 9999
+        Low_lim = -1999
+        Select Case SetNo
+            Case 1, ALM3, 17, 18, 44, 45, 48, 49, 52, 53, 138 To 140
+                Limitchk_sensorN(DevNo, 1, SetNo)
+            Case 66, 76, 82, 83, 109, 110, 152 To 154
+                Limitchk_sensorN(DevNo, 2, SetNo)
+            Case 23, 24, 27, 28, 88, 89
+                High_lim = 105
+                Low_lim = -5
+            Case 42, 107
+                High_lim = 1050
+                Low_lim = -50
+            Case 62
+                High_lim = 5999
+                Low_lim = 0
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The range check of the open settings window: each shown value of unit DevNo outside the
+    ''' range Makeranges gives is marked Khaki, the others white. High_lim and Low_lim are put back,
+    ''' since a value dialog that checks against them may be open (a timer tick can run this).
+    ''' </summary>
+    Public Sub RangesChkTest(ByVal DevNo As Short)
+        Dim HighKeep As Short = High_lim
+        Dim LowKeep As Short = Low_lim
+        Dim n As Short
+        If Not Subdisp_SetFormLoad Or DevNo <> SelCh3 Then Exit Sub
+        For n = 1 To AdrNo
+            If VisibleSet(n) And SubDisp_Set.Lbls(n) IsNot Nothing Then
+                Makeranges(DevNo, n)
+                If setdata(DevNo, n) < Low_lim Or setdata(DevNo, n) > High_lim Then
+                    SubDisp_Set.Lbls(n).BackColor = Color.Khaki
+                Else
+                    SubDisp_Set.Lbls(n).BackColor = Color.White
+                End If
+            End If
+        Next n
+        High_lim = HighKeep
+        Low_lim = LowKeep
+    End Sub
+
+    ''' <summary>
+    ''' The OK of the value dialogs: a raw value inside Low_lim to High_lim becomes setting SetNo of
+    ''' the unit shown in SubDisp_Set, and timer state 5 sends it (not in demo mode), as SelectDisp
+    ''' does. Returns False, storing nothing, for a value out of range.
+    ''' </summary>
+    Public Function SetItemValue(ByVal Raw As Double) As Boolean
+        If Raw < Low_lim Or Raw > High_lim Then Return False
+        setdata(SelCh3, SetNo) = CShort(Raw)
+        SetDevNo = SelCh3
+        datachangeflg = True
+        If Demoflg = False Then
+            CommState = 5
+        End If
+        Return True
+    End Function
 
 End Module

@@ -1,5 +1,5 @@
-' PLACEHOLDER: to be written
+''' <summary>
+''' SettingDisp2 for item 107, the CH2 manual output; init_setdata writes its texts here.
+''' </summary>
 Public Class ManualSetting2
-    Inherits System.Windows.Forms.Form
-    Friend Label2 As New Label, Label4 As New Label, ChangeData As New Label, DispSetdata As New TextBox
 End Class

@@ -1,5 +1,44 @@
-' PLACEHOLDER: to be written
+''' <summary>
+''' Entry of a new value for a CH1 setting. SettingDisp2 (CH2 settings), ManualSetting (item 42)
+''' and ManualSetting2 (item 107) are this dialog too. Before ShowDialog, init_setdata has written
+''' the present value into Label2 and the range into Label4, and left the raw range in
+''' High_lim/Low_lim and the decimals in DecimalPoint (DecimalPoint2 for CH2); the caller reads
+''' nothing back, so OK stores the value itself.
+''' </summary>
 Public Class SettingDisp
-    Inherits System.Windows.Forms.Form
-    Friend Label2 As New Label, Label4 As New Label, ChangeData As New Label, DispSetdata As New TextBox
+
+    ''' <summary>
+    ''' The decimals the entry is given in; the CH2 dialogs override it.
+    ''' </summary>
+    Protected Overridable Function Decimals() As Short
+        Return DecimalPoint
+    End Function
+
+    ''' <summary>
+    ''' Titles the dialog with the caption of the item's button; Label2 and Label4 keep the caller's
+    ''' texts.
+    ''' </summary>
+    Private Sub SettingDisp_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Me.Text = My.Resources.ResourceManager.GetString("btn" & Format(SetNo, "000"))
+    End Sub
+
+    ''' <summary>
+    ''' A number inside the range, times 10 to the power Decimals, becomes the raw value of SetNo
+    ''' and the dialog closes. Any other entry is refused with msg077 and the dialog stays open.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        If IsNumeric(DispSetdata.Text) AndAlso SetItemValue(Math.Round(Val(DispSetdata.Text) * 10 ^ Decimals(), MidpointRounding.AwayFromZero)) Then
+            Me.Close()
+        Else
+            ChangeData.Text = My.Resources.msg077
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Closes without changing anything.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
+        Me.Close()
+    End Sub
+
 End Class

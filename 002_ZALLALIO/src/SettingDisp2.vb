@@ -1,5 +1,10 @@
-' PLACEHOLDER: to be written
+''' <summary>
+''' SettingDisp for a CH2 setting: the entry is given in DecimalPoint2 decimals.
+''' </summary>
 Public Class SettingDisp2
-    Inherits System.Windows.Forms.Form
-    Friend Label2 As New Label, Label4 As New Label, ChangeData As New Label, DispSetdata As New TextBox
+
+    Protected Overrides Function Decimals() As Short
+        Return DecimalPoint2
+    End Function
+
 End Class

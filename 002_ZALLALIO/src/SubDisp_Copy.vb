@@ -99,7 +99,7 @@ Public Class SubDisp_Copy
                         ' Only an ACK reply stores the parsed value. A NAK or any other reply
                         ' stores 0 and the read continues. Only an empty reply aborts the read.
                         Select Case Microsoft.VisualBasic.Left(Data, 1)
-                            Case ACK
+                            Case Chr(ACK)
                                 SetDevPara(DevNo, loopi) = Val("&H" & STDCom.GetNData(Data, 1))
                             Case Else
                                 SetDevPara(DevNo, loopi) = 0
@@ -206,19 +206,19 @@ NextLoop:
 
         ' These bits are tested again before every single write. A status change during the copy
         ' stops the remaining writes.
-        If (MonCH1STATUS(DevCh) And &H2000) = &H2000 Or (MonCH2STATUS(DevCh) And &H2000) = &H2000 Then
+        If (MonCH1STATUS(DevCh2) And &H2000) = &H2000 Or (MonCH2STATUS(DevCh2) And &H2000) = &H2000 Then
             MsgBox(My.Resources.msg706, MsgBoxStyle.Exclamation, My.Resources.msg007)
             BLoadok = False ' 書き込み禁止
             Exit Sub
         End If
-        If (MonCH1STATUS(DevCh) And &H1000) = &H1000 Or (MonCH2STATUS(DevCh) And &H1000) = &H1000 Then
+        If (MonCH1STATUS(DevCh2) And &H1000) = &H1000 Or (MonCH2STATUS(DevCh2) And &H1000) = &H1000 Then
             MsgBox(My.Resources.msg705, MsgBoxStyle.Exclamation, My.Resources.msg007)
             BLoadok = False
             Exit Sub
         End If
 
-        ' Parameters 46 and 81 get a 2500 timeout. All others use the shared Timeout.
-        If ComNo = 46 Or ComNo = 81 Then
+        ' Parameters 16 and 81 get a 2500 timeout. All others use the shared Timeout.
+        If ComNo = 16 Or ComNo = 81 Then
             STDCom.TimeOut = 2500
         Else
             STDCom.TimeOut = Timeout
@@ -233,11 +233,11 @@ NextLoop:
             Data = Sendcomm(Chr(32 + DevCh2), " ", "P", Comm, Data, 3)
 
             Select Case Microsoft.VisualBasic.Left(Data, 1)
-                Case ACK
+                Case Chr(ACK)
                     datachangeflg = True
                 ' On a NAK the operator chooses. Yes goes on to the next parameter, No aborts the
                 ' copy.
-                Case NAK
+                Case Chr(NAK)
                     Topic = ComCh(ComNo)
                     If Topic = 1 Then
                         Buf = "CH1 "
@@ -350,12 +350,12 @@ NextLoop:
 
                 If DevCh2 = SelCh Or DevCh2 = SelCh3 Then
                     Me.Hide()
+                    ALLdata = 1
                     ReadDisp.WaitBar.Maximum = ALLdata * 165
                     ReadState = 0
                     ReadDisp.Show()
                     ReadDisp.Refresh()
                     SubDisp_Set.Enabled = False
-                    ALLdata = 1
                     Int1 = 0
                     Setdata_read(DevCh2, ALLdata, Int1, True)
                     SubDisp_Set.Enabled = True

@@ -1215,7 +1215,7 @@ exitsub:
                 VisibleSet(70) = True
                 VisibleSet(71) = True
                 VisibleSet(72) = False
-                VisibleSet(73) = False
+                VisibleSet(73) = True
 
             ElseIf setdata(SelCh3, 70) = 0 And setdata(SelCh3, 71) = 0 Then
                 Lbls(67).Visible = True
