@@ -23,8 +23,11 @@ Public Class SettingsTests
         Dim regfile As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-registers.txt")
         File.WriteAllLines(regfile, registers)
         Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", regfile)
-        ' A settings window an earlier run left (disposed, never closed) still counts as open.
+        ' What an earlier run leaves and a start does not reset: a settings window disposed
+        ' without closing still counts as open, and the start-up read's progress goes on from the
+        ' last count (past its bar's end, which stops the start-up read).
         Hedar.Subdisp_SetFormLoad = False
+        Hedar.WaitData = 0
         RunSta(Sub()
                    ' Mono ties a timer to the thread's message queue only if the queue exists
                    ' when the timer starts; on a UI thread but the first, DoEvents makes it.
@@ -59,12 +62,18 @@ Public Class SettingsTests
 
     ' Answers every message box with answer and keeps its text in shown; a file dialog (Mono's form
     ' for it) gets the path typed into its file-name box and is accepted.
+    ' The file dialog is left a second to list its folder: Mono's folder reader fails on a
+    ' dialog closed before it is done.
     Private Shared Function Answer(ByVal shown As List(Of String), ByVal path As String, ByVal Optional reply As DialogResult = DialogResult.Yes) As IDisposable
+        Dim seen As Date = Date.MaxValue
         Return Watch(Function(f As Form)
                          If MessageText(f) IsNot Nothing Then
                              shown.Add(MessageText(f))
                              f.DialogResult = If(f.Controls.Count = 1, DialogResult.OK, reply)
                          ElseIf f.GetType().Name = "DialogForm" Then
+                             If seen = Date.MaxValue Then seen = Date.Now
+                             If Date.Now < seen.AddSeconds(1) Then Return False
+                             seen = Date.MaxValue
                              f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                              CType(f.AcceptButton, Button).PerformClick()
                          Else
@@ -80,6 +89,14 @@ Public Class SettingsTests
                     F.MainDisp.MainDisplay()
                     Return cond()
                 End Function)
+    End Sub
+
+    ' Clicks a button of the load, save and copy windows. They move ReadDisp's bar up to 165 or
+    ' 330 but set its Maximum only on the ReadDisp their Load found; a ReadDisp shown and closed
+    ' since is a new one, whose ProgressBar (today's ReadDisp) stops at 100 and throws above.
+    Private Shared Sub Click(ByVal b As Button)
+        F.ReadDisp.WaitBar.Maximum = 20000
+        b.PerformClick()
     End Sub
 
     ' Opens Setting > Parameters (no password set) and waits for the window.
@@ -212,6 +229,83 @@ Public Class SettingsTests
                                          {s.Lbls(42).Text, s.Lbls(107).Text, s.Lbls(1).Text, s.Lbls(66).Text, s.Lbls(40).Text, s.Lbls(105).Text})
                         End Sub, Unit0)
         Assert.Equal(Enumerable.Repeat(ZALLALIO.My.Resources.Resources.msg077, 5), Refusals)
+        Reset()
+    End Sub
+
+    <Theory, InlineData(False), InlineData(True)>
+    Sub OneUnitIsSavedToAFileAndLoadedIntoAnother(ByVal demo As Boolean)
+        Reset()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-unit.wdf")
+        If File.Exists(path) Then File.Delete(path)
+        Dim shown As New List(Of String)
+        StartMain(demo, Sub()
+                            OpenSet()
+                            F.SubDisp_Set.UnitToolStripMenuItem.PerformClick()
+                            Dim ls As SubDisp_LoadSave = F.SubDisp_LoadSave
+                            Using Answer(shown, path)
+                                Click(ls.BtnSave)
+                                ls.CmbCH.SelectedIndex = 1
+                                Click(ls.BtnLoad)
+                            End Using
+                            For Each n As Integer In {1, 3, 17, 18, 23, 68, 82}
+                                Assert.Equal(Hedar.setdata(0, n), Unit1(n))
+                            Next
+                        End Sub, Unit0.Concat({"0 0001 0064", "1 0001 0065", "0 0003 0032", "0 0017 005F", "0 0053 0033"}).ToArray())
+        Dim lines() As String = File.ReadAllLines(path)
+        Assert.Equal(172, lines.Length)
+        Assert.Equal({"2801", "1526", CStr(Hedar.RD_VER_number(0)), "0", "0", "0", "0", "100"}, lines.Take(8))
+        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
+        File.Delete(path)
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub AllUnitsAreSavedToOneFileAndLoadedBack()
+        Reset()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-all.wdf")
+        If File.Exists(path) Then File.Delete(path)
+        Dim shown As New List(Of String)
+        StartMain(False, Sub()
+                             OpenSet()
+                             F.SubDisp_Set.UnitsToolStripMenuItem.PerformClick()
+                             Dim al As SubDisp_AllLoadSave = F.SubDisp_AllLoadSave
+                             Using Answer(shown, path)
+                                 Click(al.BtnSave)
+                                 ' The units change after the save; the load puts them back.
+                                 Hedar.STDCom.RWcomm(" ", " ", "P", "0003", "0007", 3)
+                                 Hedar.STDCom.RWcomm("!", " ", "P", "0003", "0008", 3)
+                                 Click(al.BtnLoad)
+                             End Using
+                             Assert.Equal({CShort(50), CShort(51)}, {Reg(0, 3), Reg(1, 3)})
+                             Assert.Equal(CShort(50), Hedar.setdata(0, 3))
+                         End Sub, "0 0003 0032", "1 0003 0033")
+        Assert.Equal(95 * 172, File.ReadAllLines(path).Length)
+        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
+        File.Delete(path)
+        Reset()
+    End Sub
+
+    ' Unit 0, the source, is in the state (status &H1000) that only forbids writing to it.
+    <Theory, InlineData(False), InlineData(True)>
+    Sub ParametersAreCopiedFromOneUnitToAnother(ByVal demo As Boolean)
+        Reset()
+        Dim shown As New List(Of String)
+        StartMain(demo, Sub()
+                            OpenSet()
+                            SetItem(3, Enter("99999", "50"))
+                            F.SubDisp_Set.SetToolStripMenuItem.PerformClick()
+                            Dim c As SubDisp_Copy = F.SubDisp_Copy
+                            c.CmbCH.SelectedIndex = 0
+                            c.CmbCH2.SelectedIndex = 1
+                            Using Answer(shown, Nothing)
+                                Click(c.BtnExe)
+                            End Using
+                            For Each n As Integer In {1, 3, 5, 17, 18, 82}
+                                Assert.Equal(Hedar.setdata(0, n), Unit1(n))
+                            Next
+                            Assert.Equal(CShort(50), Unit1(3))
+                        End Sub, "0 0001 0064", "1 0001 0065", "0 0005 00F0", "0 0011 055A", "0 0012 FF38", "0 0061 0320", "0 0083 1000")
+        Assert.Equal({ZALLALIO.My.Resources.Resources.msg027, ZALLALIO.My.Resources.Resources.msg028}, shown)
         Reset()
     End Sub
 
