@@ -60,16 +60,16 @@ Public Class SettingsTests
         Return True
     End Function
 
-    ' Answers every message box with answer and keeps its text in shown; a file dialog (Mono's form
-    ' for it) gets the path typed into its file-name box and is accepted.
-    ' The file dialog is left a second to list its folder: Mono's folder reader fails on a
-    ' dialog closed before it is done.
-    Private Shared Function Answer(ByVal shown As List(Of String), ByVal path As String, ByVal Optional reply As DialogResult = DialogResult.Yes) As IDisposable
+    ' Answers every message box, Yes or OK, or No where its text is one of no, and keeps its text in
+    ' shown; a file dialog (Mono's form for it) gets path typed into its file-name box and is
+    ' accepted. The file dialog is left a second to list its folder: Mono's folder reader fails on
+    ' a dialog closed before it is done.
+    Private Shared Function Answer(ByVal shown As List(Of String), ByVal path As String, ByVal ParamArray no() As String) As IDisposable
         Dim seen As Date = Date.MaxValue
         Return Watch(Function(f As Form)
                          If MessageText(f) IsNot Nothing Then
                              shown.Add(MessageText(f))
-                             f.DialogResult = If(f.Controls.Count = 1, DialogResult.OK, reply)
+                             f.DialogResult = If(f.Controls.Count = 1, DialogResult.OK, If(no.Contains(MessageText(f)), DialogResult.No, DialogResult.Yes))
                          ElseIf f.GetType().Name = "DialogForm" Then
                              If seen = Date.MaxValue Then seen = Date.Now
                              If Date.Now < seen.AddSeconds(1) Then Return False
@@ -306,6 +306,198 @@ Public Class SettingsTests
                             Assert.Equal(CShort(50), Unit1(3))
                         End Sub, "0 0001 0064", "1 0001 0065", "0 0005 00F0", "0 0011 055A", "0 0012 FF38", "0 0061 0320", "0 0083 1000")
         Assert.Equal({ZALLALIO.My.Resources.Resources.msg027, ZALLALIO.My.Resources.Resources.msg028}, shown)
+        Reset()
+    End Sub
+
+    ' Shows dialog d as BtnSets_Click does, enters each of entries in turn (minutes:seconds for
+    ' SettingTime) and clicks OK; returns what it showed each time: its message, or "closed".
+    Private Shared Function Entries(ByVal d As Form, ByVal ParamArray typed() As String) As List(Of String)
+        Dim said As New List(Of String)
+        Using Watch(Function(f As Form)
+                        If f IsNot d Then Return False
+                        said.Add(d.Controls("Label2").Text & "|" & If(TypeOf d Is SettingDisp, d.Controls("Label4").Text, ""))
+                        For Each e As String In typed
+                            If TypeOf d Is SettingTime Then
+                                CType(d, SettingTime).Text_Time1.Text = e.Split(":"c)(0)
+                                CType(d, SettingTime).Text_Time2.Text = e.Split(":"c)(1)
+                            Else
+                                CType(d, SettingDisp).DispSetdata.Text = e
+                            End If
+                            CType(d.AcceptButton, Button).PerformClick()
+                            said.Add(If(d.Visible, d.Controls("ChangeData").Text, "closed"))
+                        Next
+                        Return True
+                    End Function)
+            d.ShowDialog()
+        End Using
+        d.Dispose()
+        Return said
+    End Function
+
+    <Fact>
+    Sub ValueDialogsScaleByTheirChannelsDecimalsAndKeepToTheRange()
+        Reset()
+        Dim no As String = ZALLALIO.My.Resources.Resources.msg077
+        RunSta(Sub()
+                   Application.DoEvents()
+                   Hedar.SelCh3 = 0
+                   Hedar.CommState = 7
+                   Hedar.High_lim = 5000
+                   Hedar.Low_lim = -100
+                   Hedar.DecimalPoint = 0
+                   Hedar.DecimalPoint2 = 2
+                   Hedar.SetNo = 66
+                   F.SettingDisp2.Label2.Text = "now"
+                   F.SettingDisp2.Label4.Text = "-1.00 to 50.00"
+                   Assert.Equal({"now|-1.00 to 50.00", no, no, "closed"}, Entries(F.SettingDisp2, "50.01", "x", "12.345"))
+                   Assert.Equal({CShort(1235), CShort(5), CShort(0)}, {Hedar.setdata(0, 66), Hedar.CommState, Hedar.SetDevNo})
+
+                   Hedar.Demoflg = True
+                   Hedar.CommState = 7
+                   Hedar.High_lim = 1050
+                   Hedar.Low_lim = -50
+                   Hedar.DecimalPoint = 1
+                   Hedar.DecimalPoint2 = 0
+                   Hedar.SetNo = 42
+                   Assert.Equal({"|", no, "closed"}, Entries(F.ManualSetting, "105.1", "-5"))
+                   Assert.Equal({CShort(-50), CShort(7)}, {Hedar.setdata(0, 42), Hedar.CommState})
+
+                   Hedar.High_lim = 5999
+                   Hedar.Low_lim = 0
+                   Hedar.SetNo = 62
+                   Hedar.setdata(0, 62) = 125
+                   Assert.Equal({"02:05|", no, no, "closed"}, Entries(F.SettingTime, "1:60", "100:0", "99:59"))
+                   Assert.Equal(CShort(5999), Hedar.setdata(0, 62))
+               End Sub)
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub MakerangesBoundsSensorValuesAndRangesChkTestMarksTheValuesOutside()
+        Reset()
+        StartMain(False, Sub()
+                             Dim s As SubDisp_Set = OpenSet()
+                             Assert.Equal({Color.Khaki, Color.White}, {s.Lbls(1).BackColor, s.Lbls(3).BackColor})
+                             Dim ranges As New List(Of Short)
+                             For Each n As Short In {1, 17, 23}
+                                 Hedar.Makeranges(0, n)
+                                 ranges.AddRange({Hedar.High_lim, Hedar.Low_lim})
+                             Next
+                             ' SV: the sensor's span (type 1: -199.9 to 400.0) within the scale.
+                             Assert.Equal(New Short() {3000, -100, 4000, -100, 105, -5}, ranges)
+                             Hedar.High_lim = 11
+                             Hedar.Low_lim = -11
+                             Hedar.DecimalPoint = 2
+                             Hedar.DecimalPoint2 = 3
+                             Hedar.RangesChkTest(0)
+                             Assert.Equal(New Short() {11, -11, 2, 3}, {Hedar.High_lim, Hedar.Low_lim, Hedar.DecimalPoint, Hedar.DecimalPoint2})
+                         End Sub, "0 0001 0FA0", "0 0010 0001", "0 0011 0BB8", "0 0012 FF9C")
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub LoadRefusesFilesOfOtherVersionsAndAsksAboutOtherModelsOrBlocks()
+        Reset()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-check.wdf")
+        Dim shown As New List(Of String)
+        StartMain(False, Sub()
+                             OpenSet()
+                             F.SubDisp_Set.UnitToolStripMenuItem.PerformClick()
+                             Dim ls As SubDisp_LoadSave = F.SubDisp_LoadSave
+                             ls.CmbCH.SelectedIndex = 1
+                             ' Header: app version, model, unit version, revision; item 3 is 77; the
+                             ' last file has item 130 (input block 1) 1 where the unit has 0.
+                             For Each header As String In {"1001 1526", "9999 1526", "2801 1234", "2801 1526"}
+                                 Dim values() As String = Enumerable.Repeat("0", 165).ToArray()
+                                 values(2) = "77"
+                                 If header = "2801 1526" Then values(129) = "1"
+                                 File.WriteAllLines(path, header.Split(" "c).Concat({"3", "0", "0", "0", "0"}).Concat(values))
+                                 Using Answer(shown, path, ZALLALIO.My.Resources.Resources.msg702, ZALLALIO.My.Resources.Resources.msg708)
+                                     Click(ls.BtnLoad)
+                                 End Using
+                             Next
+                             Assert.Equal(CShort(0), Reg(1, 3))
+                         End Sub)
+        With ZALLALIO.My.Resources.Resources.ResourceManager
+            Assert.Equal({"msg030", "msg701", "msg030", "msg723", "msg030", "msg702", "msg030", "msg708"}.Select(Function(m) .GetString(m)),
+                         shown.Select(Function(t) t.Split(ChrW(13))(0)))
+        End With
+        Assert.EndsWith(ZALLALIO.My.Resources.Resources.msg724 & "9.9.9.9" & ZALLALIO.My.Resources.Resources.msg725 & ZALLALIO.My.Resources.Resources.msg726, shown(3))
+        File.Delete(path)
+        Reset()
+    End Sub
+
+    ' A comm line put into the running program: reads, and writes unless Nak is set, go on to the
+    ' stand-in; each write's register is kept with the timeout it went out with; while Nak is set
+    ' a write is answered NAK with error 5 (register limit).
+    Private Class TestComm
+        Implements Shinkocomm.STDComm
+        Private ReadOnly Stand As Shinkocomm.STDComm
+        Public Nak As Boolean
+        Public ReadOnly Writes As New List(Of String)
+
+        Public Sub New(ByVal stand As Shinkocomm.STDComm)
+            Me.Stand = stand
+        End Sub
+
+        Public Property EventsCheck() As Boolean Implements Shinkocomm._STDComm.EventsCheck
+        Public Property ComMsgCheck() As Boolean Implements Shinkocomm._STDComm.ComMsgCheck
+        Public Property Sendwait() As Short Implements Shinkocomm._STDComm.Sendwait
+        Public Property TimeOut() As Integer Implements Shinkocomm._STDComm.TimeOut
+        Public Property Port() As String Implements Shinkocomm._STDComm.Port
+        Public Property BaudRate() As String Implements Shinkocomm._STDComm.BaudRate
+        Public Property SelectProtocol() As Short Implements Shinkocomm._STDComm.SelectProtocol
+        Public Property Pality() As String Implements Shinkocomm._STDComm.Pality
+        Public Property DataBit() As String Implements Shinkocomm._STDComm.DataBit
+        Public Property StopBit() As String Implements Shinkocomm._STDComm.StopBit
+        Public Sub RecvBufClear() Implements Shinkocomm._STDComm.RecvBufClear
+        End Sub
+        Public Sub SendBufClear() Implements Shinkocomm._STDComm.SendBufClear
+        End Sub
+        Public Sub PortClose() Implements Shinkocomm._STDComm.PortClose
+        End Sub
+        Public Function PortOpen() As Boolean Implements Shinkocomm._STDComm.PortOpen
+            Return True
+        End Function
+
+        Public Function RWcomm(ByVal adr As String, ByVal subadr As String, ByVal cmdType As String, ByVal item As String, ByVal data As String, Optional ByVal retn As Short = 3) As String Implements Shinkocomm._STDComm.RWcomm
+            If cmdType <> "P" Then Return Stand.RWcomm(adr, subadr, cmdType, item, data, retn)
+            Writes.Add(item & " " & TimeOut)
+            Return If(Nak, ChrW(21) & "05", Stand.RWcomm(adr, subadr, cmdType, item, data, retn))
+        End Function
+
+        Public Function GetNData(ByVal reply As String, Optional ByVal n As Short = 1) As String Implements Shinkocomm._STDComm.GetNData
+            Return Stand.GetNData(reply, n)
+        End Function
+    End Class
+
+    <Fact>
+    Sub InputTypesGoOutWithTheLongTimeoutAndANakKeepsTheOldValueOrAsks()
+        Reset()
+        Dim shown As New List(Of String)
+        Dim nak As String = "CH1 " & ZALLALIO.My.Resources.Resources.btn016 & " : " & ZALLALIO.My.Resources.Resources.msg704 & vbCrLf & ZALLALIO.My.Resources.Resources.msg711
+        StartMain(False, Sub()
+                             Dim s As SubDisp_Set = OpenSet()
+                             Dim comm As New TestComm(Hedar.STDCom)
+                             Hedar.STDCom = comm
+                             For Each n As Integer In {16, 81}
+                                 SetItem(n, Choose(1))
+                                 Settle(Function() Hedar.CommState = 7)
+                             Next
+                             Assert.Equal({"0010 2500", "0060 2500"}, comm.Writes.Where(Function(w) w.StartsWith("0010") Or w.StartsWith("0060")))
+
+                             comm.Nak = True
+                             SetItem(3, Enter("99999", "50"))
+                             Assert.Equal({CShort(0), CShort(0)}, {Hedar.setdata(0, 3), Reg(0, 3)})
+                             Assert.True(s.GrbErr.Visible And s.Label2.Text = ZALLALIO.My.Resources.Resources.msg077)
+
+                             s.SetToolStripMenuItem.PerformClick()
+                             F.SubDisp_Copy.CmbCH2.SelectedIndex = 1
+                             Using Answer(shown, Nothing, nak)
+                                 Click(F.SubDisp_Copy.BtnExe)
+                             End Using
+                         End Sub)
+        Assert.Equal({ZALLALIO.My.Resources.Resources.msg027, nak, ZALLALIO.My.Resources.Resources.msg703}, shown)
         Reset()
     End Sub
 
