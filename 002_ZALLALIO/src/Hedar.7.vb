@@ -601,10 +601,10 @@ Partial Module Hedar
     ''' <summary>
     ''' The OK of the value dialogs: a raw value inside Low_lim to High_lim becomes setting SetNo of
     ''' the unit shown in SubDisp_Set, and timer state 5 sends it (not in demo mode), as SelectDisp
-    ''' does. Returns False, storing nothing, for a value out of range.
+    ''' does. Returns False, storing nothing, for a value out of range (or NaN, no number).
     ''' </summary>
     Public Function SetItemValue(ByVal Raw As Double) As Boolean
-        If Raw < Low_lim Or Raw > High_lim Then Return False
+        If Not (Raw >= Low_lim And Raw <= High_lim) Then Return False
         setdata(SelCh3, SetNo) = CShort(Raw)
         SetDevNo = SelCh3
         datachangeflg = True

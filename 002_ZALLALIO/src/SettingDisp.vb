@@ -1,9 +1,9 @@
 ''' <summary>
-''' Entry of a new value for a CH1 setting. SettingDisp2 (CH2 settings), ManualSetting (item 42)
-''' and ManualSetting2 (item 107) are this dialog too. Before ShowDialog, init_setdata has written
-''' the present value into Label2 and the range into Label4, and left the raw range in
-''' High_lim/Low_lim and the decimals in DecimalPoint (DecimalPoint2 for CH2); the caller reads
-''' nothing back, so OK stores the value itself.
+''' Entry of a new value for a CH1 setting. SettingDisp2 (CH2 settings), ManualSetting (item 42),
+''' ManualSetting2 (item 107) and SettingTime (item 62) are this dialog too. Before ShowDialog,
+''' init_setdata has written the present value into Label2 and the range into Label4, and left
+''' the raw range in High_lim/Low_lim and the decimals in DecimalPoint (DecimalPoint2 for CH2);
+''' the caller reads nothing back, so OK stores the value itself.
 ''' </summary>
 Public Class SettingDisp
 
@@ -23,11 +23,20 @@ Public Class SettingDisp
     End Sub
 
     ''' <summary>
-    ''' A number inside the range, times 10 to the power Decimals, becomes the raw value of SetNo
-    ''' and the dialog closes. Any other entry is refused with msg077 and the dialog stays open.
+    ''' The raw value entered: the number times 10 to the power Decimals, or NaN for an entry that
+    ''' is no number. SettingTime reads its two fields instead.
+    ''' </summary>
+    Protected Overridable Function Entry() As Double
+        If Not IsNumeric(DispSetdata.Text) Then Return Double.NaN
+        Return Math.Round(Val(DispSetdata.Text) * 10 ^ Decimals(), MidpointRounding.AwayFromZero)
+    End Function
+
+    ''' <summary>
+    ''' An entry inside the range becomes the raw value of SetNo and the dialog closes. Any other
+    ''' entry is refused with msg077 and the dialog stays open.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
-        If IsNumeric(DispSetdata.Text) AndAlso SetItemValue(Math.Round(Val(DispSetdata.Text) * 10 ^ Decimals(), MidpointRounding.AwayFromZero)) Then
+        If SetItemValue(Entry()) Then
             Me.Close()
         Else
             ChangeData.Text = My.Resources.msg077

@@ -99,6 +99,25 @@ Public Class SettingsTests
         b.PerformClick()
     End Sub
 
+    ' Saves with save, runs between, loads with load (the file dialogs answered with path, the
+    ' questions with Yes) and returns the messages shown.
+    Private Shared Function SaveAndLoad(ByVal path As String, ByVal save As Button, ByVal between As Action, ByVal load As Button) As List(Of String)
+        Dim shown As New List(Of String)
+        Using Answer(shown, path)
+            Click(save)
+            between()
+            Click(load)
+        End Using
+        Return shown
+    End Function
+
+    ' A path in the temporary folder where no file is.
+    Private Shared Function TempFile(ByVal name As String) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), name)
+        If File.Exists(path) Then File.Delete(path)
+        Return path
+    End Function
+
     ' Opens Setting > Parameters (no password set) and waits for the window.
     Private Shared Function OpenSet() As SubDisp_Set
         F.MainDisp.ParametersToolStripMenuItem.PerformClick()
@@ -126,7 +145,7 @@ Public Class SettingsTests
     Private Shared Function Enter(ByVal bad As String, ByVal good As String) As Func(Of Form, Boolean)
         Return Function(f As Form)
                    Dim d As SettingDisp = TryCast(f, SettingDisp)
-                   If d Is Nothing Then Return False
+                   If d Is Nothing OrElse TypeOf d Is SettingTime Then Return False
                    d.DispSetdata.Text = bad
                    d.Button1.PerformClick()
                    Refusals.Add(If(d.Visible, d.ChangeData.Text, "taken"))
@@ -235,18 +254,13 @@ Public Class SettingsTests
     <Theory, InlineData(False), InlineData(True)>
     Sub OneUnitIsSavedToAFileAndLoadedIntoAnother(ByVal demo As Boolean)
         Reset()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-unit.wdf")
-        If File.Exists(path) Then File.Delete(path)
-        Dim shown As New List(Of String)
+        Dim path As String = TempFile("settings-unit.wdf")
         StartMain(demo, Sub()
                             OpenSet()
                             F.SubDisp_Set.UnitToolStripMenuItem.PerformClick()
                             Dim ls As SubDisp_LoadSave = F.SubDisp_LoadSave
-                            Using Answer(shown, path)
-                                Click(ls.BtnSave)
-                                ls.CmbCH.SelectedIndex = 1
-                                Click(ls.BtnLoad)
-                            End Using
+                            Dim shown As List(Of String) = SaveAndLoad(path, ls.BtnSave, Sub() ls.CmbCH.SelectedIndex = 1, ls.BtnLoad)
+                            Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
                             For Each n As Integer In {1, 3, 17, 18, 23, 68, 82}
                                 Assert.Equal(Hedar.setdata(0, n), Unit1(n))
                             Next
@@ -254,7 +268,6 @@ Public Class SettingsTests
         Dim lines() As String = File.ReadAllLines(path)
         Assert.Equal(172, lines.Length)
         Assert.Equal({"2801", "1526", CStr(Hedar.RD_VER_number(0)), "0", "0", "0", "0", "100"}, lines.Take(8))
-        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
         File.Delete(path)
         Reset()
     End Sub
@@ -262,25 +275,21 @@ Public Class SettingsTests
     <Fact>
     Sub AllUnitsAreSavedToOneFileAndLoadedBack()
         Reset()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-all.wdf")
-        If File.Exists(path) Then File.Delete(path)
-        Dim shown As New List(Of String)
+        Dim path As String = TempFile("settings-all.wdf")
         StartMain(False, Sub()
                              OpenSet()
                              F.SubDisp_Set.UnitsToolStripMenuItem.PerformClick()
                              Dim al As SubDisp_AllLoadSave = F.SubDisp_AllLoadSave
-                             Using Answer(shown, path)
-                                 Click(al.BtnSave)
-                                 ' The units change after the save; the load puts them back.
-                                 Hedar.STDCom.RWcomm(" ", " ", "P", "0003", "0007", 3)
-                                 Hedar.STDCom.RWcomm("!", " ", "P", "0003", "0008", 3)
-                                 Click(al.BtnLoad)
-                             End Using
+                             ' The units change after the save; the load puts them back.
+                             Dim shown As List(Of String) = SaveAndLoad(path, al.BtnSave, Sub()
+                                                                                             Hedar.STDCom.RWcomm(" ", " ", "P", "0003", "0007", 3)
+                                                                                             Hedar.STDCom.RWcomm("!", " ", "P", "0003", "0008", 3)
+                                                                                         End Sub, al.BtnLoad)
+                             Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
                              Assert.Equal({CShort(50), CShort(51)}, {Reg(0, 3), Reg(1, 3)})
                              Assert.Equal(CShort(50), Hedar.setdata(0, 3))
                          End Sub, "0 0003 0032", "1 0003 0033")
         Assert.Equal(95 * 172, File.ReadAllLines(path).Length)
-        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
         File.Delete(path)
         Reset()
     End Sub
@@ -398,7 +407,7 @@ Public Class SettingsTests
     <Fact>
     Sub LoadRefusesFilesOfOtherVersionsAndAsksAboutOtherModelsOrBlocks()
         Reset()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-check.wdf")
+        Dim path As String = TempFile("settings-check.wdf")
         Dim shown As New List(Of String)
         StartMain(False, Sub()
                              OpenSet()
