@@ -18,7 +18,8 @@ Public Class SettingsTests
     ' Starts the program from Sub Main (in demo mode or on the stand-in with the given registers)
     ' and runs check on the main window. The start-up forms are answered as a user would: the
     ' communication dialog, the placeholder or the real one, by setting its globals here; msg017
-    ' (choose the units?) with No; the splash by StepEnd, which the placeholder never sets.
+    ' (choose the units?) with No; the splash by StepEnd while communicate waits for it (the
+    ' placeholder never sets it).
     Private Shared Sub StartMain(ByVal demo As Boolean, ByVal check As Action, ByVal ParamArray registers() As String)
         Dim regfile As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings-registers.txt")
         File.WriteAllLines(regfile, registers)
@@ -51,7 +52,7 @@ Public Class SettingsTests
             Hedar.Send = "0"
             Hedar.StepEnd = True
         ElseIf TypeOf f Is Opning Then
-            Hedar.StepEnd = True
+            If Hedar.CommState = 0 Then Hedar.StepEnd = True
         ElseIf MessageText(f) = ZALLALIO.My.Resources.Resources.msg017 Then
             f.DialogResult = DialogResult.No
         Else
@@ -217,6 +218,8 @@ Public Class SettingsTests
         Refusals.Clear()
         StartMain(demo, Sub()
                             Dim s As SubDisp_Set = OpenSet()
+                            ' The unit's values (in demo mode inifile.wdf's) all lie in their ranges.
+                            Assert.DoesNotContain(Color.Khaki, s.Lbls.Where(Function(l) l IsNot Nothing).Select(Function(l) l.BackColor))
                             ' Manual mode on both channels (in demo mode it shows items 42 and 107).
                             SetItem(41, Choose(1))
                             SetItem(106, Choose(1))
