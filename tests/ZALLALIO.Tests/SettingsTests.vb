@@ -29,14 +29,18 @@ Public Class SettingsTests
         ' last count (past its bar's end, which stops the start-up read).
         Hedar.Subdisp_SetFormLoad = False
         Hedar.WaitData = 0
-        RunSta(Sub()
-                   ' Mono ties a timer to the thread's message queue only if the queue exists
-                   ' when the timer starts; on a UI thread but the first, DoEvents makes it.
-                   Application.DoEvents()
-                   Using Watch(Function(f As Form) StartUp(f, demo))
-                       RunMain(check)
-                   End Using
-               End Sub)
+        Try
+            RunSta(Sub()
+                       ' Mono ties a timer to the thread's message queue only if the queue exists
+                       ' when the timer starts; on a UI thread but the first, DoEvents makes it.
+                       Application.DoEvents()
+                       Using Watch(Function(f As Form) StartUp(f, demo))
+                           RunMain(check)
+                       End Using
+                   End Sub)
+        Finally
+            File.Delete(regfile)
+        End Try
     End Sub
 
     Private Shared Function StartUp(ByVal f As Form, ByVal demo As Boolean) As Boolean
