@@ -31,9 +31,6 @@ Public Class SettingsTests
         Hedar.WaitData = 0
         Try
             RunSta(Sub()
-                       ' Mono ties a timer to the thread's message queue only if the queue exists
-                       ' when the timer starts; on a UI thread but the first, DoEvents makes it.
-                       Application.DoEvents()
                        Using Watch(Function(f As Form) StartUp(f, demo))
                            RunMain(check)
                        End Using
@@ -96,22 +93,14 @@ Public Class SettingsTests
                 End Function)
     End Sub
 
-    ' Clicks a button of the load, save and copy windows. They move ReadDisp's bar up to 165 or
-    ' 330 but set its Maximum only on the ReadDisp their Load found; a ReadDisp shown and closed
-    ' since is a new one, whose ProgressBar (today's ReadDisp) stops at 100 and throws above.
-    Private Shared Sub Click(ByVal b As Button)
-        F.ReadDisp.WaitBar.Maximum = 20000
-        b.PerformClick()
-    End Sub
-
     ' Saves with save, runs between, loads with load (the file dialogs answered with path, the
     ' questions with Yes) and returns the messages shown.
     Private Shared Function SaveAndLoad(ByVal path As String, ByVal save As Button, ByVal between As Action, ByVal load As Button) As List(Of String)
         Dim shown As New List(Of String)
         Using Answer(shown, path)
-            Click(save)
+            save.PerformClick()
             between()
-            Click(load)
+            load.PerformClick()
         End Using
         Return shown
     End Function
@@ -314,7 +303,7 @@ Public Class SettingsTests
                             c.CmbCH.SelectedIndex = 0
                             c.CmbCH2.SelectedIndex = 1
                             Using Answer(shown, Nothing)
-                                Click(c.BtnExe)
+                                c.BtnExe.PerformClick()
                             End Using
                             For Each n As Integer In {1, 3, 5, 17, 18, 82}
                                 Assert.Equal(Hedar.setdata(0, n), Unit1(n))
@@ -429,7 +418,7 @@ Public Class SettingsTests
                                  If header = "2801 1526" Then values(129) = "1"
                                  File.WriteAllLines(path, header.Split(" "c).Concat({"3", "0", "0", "0", "0"}).Concat(values))
                                  Using Answer(shown, path, ZALLALIO.My.Resources.Resources.msg702, ZALLALIO.My.Resources.Resources.msg708)
-                                     Click(ls.BtnLoad)
+                                     ls.BtnLoad.PerformClick()
                                  End Using
                              Next
                              Assert.Equal(CShort(0), Reg(1, 3))
@@ -510,7 +499,7 @@ Public Class SettingsTests
                              s.SetToolStripMenuItem.PerformClick()
                              F.SubDisp_Copy.CmbCH2.SelectedIndex = 1
                              Using Answer(shown, Nothing, nak)
-                                 Click(F.SubDisp_Copy.BtnExe)
+                                 F.SubDisp_Copy.BtnExe.PerformClick()
                              End Using
                          End Sub)
         Assert.Equal({ZALLALIO.My.Resources.Resources.msg027, nak, ZALLALIO.My.Resources.Resources.msg703}, shown)
