@@ -168,7 +168,7 @@ Partial Public Class MainDisp
                 End If
                 ' A verified unit more than 5000 ms past Timer1_Com_count gets TracePowerAcessflg
                 ' set; in every other case the six TraceEx slots for this address are zeroed.
-                If Devicechk(ReDevNo) > 0 And (timeGetTime() - Timer1_Com_count(ReDevNo) > 5000 Or Timer1_Com_count(ReDevNo) - timeGetTime() > 4294962296.0#) Then
+                If Devicechk(ReDevNo) > 0 And (timeGetTime() - Timer1_Com_count(ReDevNo) + 4294967296.0#) Mod 4294967296.0# > 5000 Then
                     TracePowerAcessflg(ReDevNo) = 1
                 Else
                     TraceExPV1(ReDevNo) = 0

@@ -373,7 +373,7 @@ Partial Public Class MainDisp
                         CH2SVY1(i, Dotcount) = Ydot6
                     Else
 
-                        Chart_Old_CH2SV = CSng(MakeTextdata(i, 66))                  '2009.05.18
+                        Chart_Old_CH2SV = CSng(MakeTextdata(i, 121))                  '2009.05.18
                         Ydot_old_CH2SV = (MAXscal - Chart_Old_CH2SV) / Scaldot_Y
                         If Ydot_old_CH2SV >= 247 Then                 'MWスケーリング
                             Ydot_old_CH2SV = 247                      'MWスケーリング

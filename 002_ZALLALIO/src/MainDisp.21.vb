@@ -445,7 +445,7 @@ Partial Public Class MainDisp
                             Hedar.datachangeflg = True
                         Else
                             '2009.01.30
-                            ReadDisp.WaitBar.Maximum = (sayear * Hedar.AdrNo)
+                            ReadDisp.WaitBar.Maximum = Hedar.AdrNo
                             Hedar.ReadState = 0
                             ReadDisp.Show()
                             ReadDisp.Refresh()

@@ -226,7 +226,7 @@ Partial Public Class MainDisp
                 Dummy_flg(DevNo) = True
                 Power_flg(DevNo) = True
                 Timer1_Com_count(DevNo) = timeGetTime
-                TracePowerAcessflg(ReDevNo) = -1
+                TracePowerAcessflg(DevNo) = -1
 
             Case Else
                 If ErrSW(DevNo, DOWN + 7) = 0 Then

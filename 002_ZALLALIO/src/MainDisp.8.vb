@@ -480,7 +480,7 @@ Partial Public Class MainDisp
 										.Rows(ItmBuff).Cells(5).Value = "OUT2"
 
 										If (MonCH2STATUS(i) And 1) = 1 Then
-											.Rows(ItmBuff).Cells(5).Style.BackColor = Color.White
+											.Rows(ItmBuff).Cells(5).Style.BackColor = co8
 										Else
 											.Rows(ItmBuff).Cells(5).Style.BackColor = Color.White
 										End If

@@ -1,4 +1,12 @@
-' PLACEHOLDER: to be written
+''' <summary>
+''' About box (menu Help > Version): the program's name and version. It is shown with ShowDialog,
+''' and its OK button closes it through its DialogResult.
+''' </summary>
 Public Class SubDisp_About
-    Inherits System.Windows.Forms.Form
+
+    Private Sub SubDisp_About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LblName.Text = My.Application.Info.Title
+        LblVersion.Text = "Version " & My.Application.Info.Version.ToString()
+    End Sub
+
 End Class
