@@ -22,17 +22,15 @@ Partial Class SubDisp_MailSelect
         'ChkAlarms
         '
         Me.ChkAlarms.CheckOnClick = True
-        Me.ChkAlarms.ColumnWidth = 240
         Me.ChkAlarms.IntegralHeight = False
         Me.ChkAlarms.Location = New System.Drawing.Point(12, 12)
-        Me.ChkAlarms.MultiColumn = True
         Me.ChkAlarms.Name = "ChkAlarms"
-        Me.ChkAlarms.Size = New System.Drawing.Size(490, 230)
+        Me.ChkAlarms.Size = New System.Drawing.Size(260, 350)
         Me.ChkAlarms.TabIndex = 0
         '
         'BtnOK
         '
-        Me.BtnOK.Location = New System.Drawing.Point(326, 252)
+        Me.BtnOK.Location = New System.Drawing.Point(96, 372)
         Me.BtnOK.Name = "BtnOK"
         Me.BtnOK.Size = New System.Drawing.Size(75, 25)
         Me.BtnOK.TabIndex = 1
@@ -41,7 +39,7 @@ Partial Class SubDisp_MailSelect
         '
         'BtnCancel
         '
-        Me.BtnCancel.Location = New System.Drawing.Point(427, 252)
+        Me.BtnCancel.Location = New System.Drawing.Point(197, 372)
         Me.BtnCancel.Name = "BtnCancel"
         Me.BtnCancel.Size = New System.Drawing.Size(75, 25)
         Me.BtnCancel.TabIndex = 2
@@ -53,7 +51,7 @@ Partial Class SubDisp_MailSelect
         Me.AcceptButton = Me.BtnOK
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.BtnCancel
-        Me.ClientSize = New System.Drawing.Size(514, 289)
+        Me.ClientSize = New System.Drawing.Size(284, 409)
         Me.Controls.Add(Me.ChkAlarms)
         Me.Controls.Add(Me.BtnOK)
         Me.Controls.Add(Me.BtnCancel)
