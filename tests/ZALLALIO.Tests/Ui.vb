@@ -28,12 +28,11 @@ Module Ui
                                     Next
                                 End Try
                             End Sub)
+        ' A thread that hangs is left behind (Mono may not deliver an abort to it) and the test fails.
+        t.IsBackground = True
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(TimeSpan.FromMinutes(3)) Then
-            t.Abort()
-            Throw New TimeoutException("UI thread did not finish")
-        End If
+        If Not t.Join(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("UI thread did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
