@@ -37,8 +37,11 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         Public Sub Print(ByVal printForm As Form, ByVal printFlags As PrintOption)
             Dim origin As Point = Point.Empty
             Dim size As Size = printForm.ClientSize
+            ' The frame is what Size adds to ClientSize, the same border on three sides and the
+            ' caption above; without a window manager (Xvfb) PointToScreen shows no frame.
             If printFlags = PrintOption.FullWindow Then
-                origin = printForm.PointToScreen(Point.Empty) - New Size(printForm.Location)
+                Dim border As Integer = (printForm.Width - printForm.ClientSize.Width) \ 2
+                origin = New Point(border, printForm.Height - printForm.ClientSize.Height - border)
                 size = printForm.Size
             End If
             Using image As New Bitmap(Math.Max(size.Width, 1), Math.Max(size.Height, 1))

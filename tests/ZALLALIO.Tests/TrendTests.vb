@@ -1,0 +1,209 @@
+' Trend chart, logging, CSV export of the parameters and printing (issue 5), each run from the
+' program's start with the Shinkocomm stand-in or in demo mode.
+Public Class TrendTests
+
+    ' Series of ChartSelect 1..7, as the names of their Hedar arrays and files begin.
+    Private Shared ReadOnly Series() As String = {"CH1PV", "CH1SV", "CH1MV", "CH1MV2", "CH2PV", "CH2SV", "CH2MV"}
+    ' What the colour dialog picks and what the scale dialog is given (Nothing: Cancel).
+    Private Shared pick As Color
+    Private Shared ReadOnly entries As New Queue(Of String)
+    Private Shared ReadOnly refused As New List(Of String)
+
+    ' Answers the start-up forms, the placeholders as well as the real ones: the serial settings
+    ' (demo or the stand-in on COM1), the question whether to pick units (No: all of them) and the
+    ' splash, whose placeholder never ends the wait.
+    Private Shared Function StartUp(ByVal f As Form, ByVal demo As Boolean) As Boolean
+        Select Case f.GetType().Name
+            Case "StartSelect"
+                f.Close()
+                Hedar.StartSelectflg = False
+                Hedar.StepEnd = True
+            Case "SubDisp_Com"
+                f.Close()
+                Hedar.Demoflg = demo
+                Hedar.CommPort = "COM1"
+                Hedar.Speed = "9600"
+                Hedar.Databit = "7"
+                Hedar.Parity = "EVEN"
+                Hedar.Stopbit = "1"
+                Hedar.Send = "0"
+                Hedar.StepEnd = True
+            Case "Opning"
+                If Hedar.CommState = 0 Then Hedar.StepEnd = True
+            Case Else
+                If MessageText(f) <> ZALLALIO.My.Resources.Resources.msg017 Then Return False
+                f.DialogResult = DialogResult.No
+        End Select
+        Return True
+    End Function
+
+    ' Runs Sub Main with the start-up answered; answer sees every other form, check runs on the
+    ' main window once it is up.
+    Private Shared Sub Start(ByVal demo As Boolean, ByVal check As Action(Of MainDisp), Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
+        ' Mono attaches a timer only to a thread that has a message queue, and DoEvents makes
+        ' one; WaitData, the start's progress count, only ever grows within one process.
+        Application.DoEvents()
+        Hedar.WaitData = 0
+        Using Watch(Function(f As Form) StartUp(f, demo) OrElse (answer IsNot Nothing AndAlso answer(f)))
+            RunMain(Sub() check(ZALLALIO.My.MyProject.Forms.MainDisp))
+        End Using
+    End Sub
+
+    ' The stand-in's answering units and their starting registers ("unit item value").
+    Private Shared Sub Controllers(ByVal units As String, ByVal ParamArray registers() As String)
+        Dim file As String = IO.Path.Combine(AppDir, "registers.txt")
+        IO.File.WriteAllLines(file, registers)
+        Environment.SetEnvironmentVariable("SHINKOCOMM_UNITS", units)
+        Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", file)
+    End Sub
+
+    Private Shared Function Arrays(ByVal n As Integer, ByVal kind As String) As Array
+        Return CType(GetType(Hedar).GetField(Series(n - 1) & kind).GetValue(Nothing), Array)
+    End Function
+
+    ' Opens the series dialog with the Trace tab's button of series n.
+    Private Shared Function OpenSeries(ByVal m As MainDisp, ByVal n As Integer) As SubDisp_ChartSelect
+        m.TabControl1.SelectedIndex = 2
+        CType(m.Controls.Find("Cmd_Color" & n, True)(0), Button).PerformClick()
+        Dim cs As SubDisp_ChartSelect = ZALLALIO.My.MyProject.Forms.SubDisp_ChartSelect
+        WaitFor(Function() cs.Visible)
+        Return cs
+    End Function
+
+    Private Shared Function Unit(ByVal cs As SubDisp_ChartSelect, ByVal i As Integer) As CheckBox
+        Return CType(cs.Controls.Find("ChkUnit" & i, False)(0), CheckBox)
+    End Function
+
+    Private Shared Function Swatch(ByVal cs As SubDisp_ChartSelect, ByVal i As Integer) As Button
+        Return CType(cs.Controls.Find("BtnColor" & i, False)(0), Button)
+    End Function
+
+    ' Answers a colour dialog with pick, and OK.
+    Private Shared Function PickColour(ByVal f As Form) As Boolean
+        If f.GetType().Name <> "DialogForm" Then Return False
+        ZALLALIO.My.MyProject.Forms.SubDisp_ChartSelect.ColorDialog1.Color = pick
+        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Return True
+    End Function
+
+    ' Answers the scale dialog with the queued entries until one is taken (or Nothing cancels);
+    ' the entries it refuses go to refused, with whether it said so.
+    Private Shared Function EnterScale(ByVal f As Form) As Boolean
+        Dim d As SettingDisp1 = TryCast(f, SettingDisp1)
+        If d Is Nothing Then Return False
+        Do While entries.Count > 0
+            Dim entry As String = entries.Dequeue()
+            If entry Is Nothing Then
+                d.BtnCancel.PerformClick()
+                Exit Do
+            End If
+            d.DispSetdata.Text = entry
+            d.BtnOK.PerformClick()
+            If d.DialogResult = DialogResult.OK Then Exit Do
+            refused.Add(entry & If(d.ChangeData.Text = "", " silently", ""))
+        Loop
+        Return True
+    End Function
+
+    <Fact>
+    Sub SeriesDialogSetsTheUnitsAndColoursOfTheSeriesItIsShownFor()
+        Reset()
+        pick = Color.FromArgb(10, 20, 30)
+        RunSta(Sub() Start(False, Sub(m)
+                                       Dim cs As SubDisp_ChartSelect = OpenSeries(m, 2)
+                                       Unit(cs, 1).Checked = True
+                                       ' Shown again for CH2 PV while open: it shows that series.
+                                       m.Cmd_Color5.PerformClick()
+                                       Assert.False(Unit(cs, 1).Checked)
+                                       Assert.Equal(Color.FromArgb(255, 20, 147).ToArgb(), Swatch(cs, 1).BackColor.ToArgb())
+                                       Assert.False(Unit(cs, 2).Enabled)
+                                       Unit(cs, 0).Checked = True
+                                       Swatch(cs, 0).PerformClick()
+                                       cs.BtnOK.PerformClick()
+                                   End Sub, AddressOf PickColour))
+        Assert.Equal({1S, 0S}, {Hedar.CH2PVCheck(0), Hedar.CH1SVCheck(1)})
+        Assert.Equal(RGB(10, 20, 30), Hedar.CH2PVColor(0))
+        Assert.Equal(pick.ToArgb(), Hedar.CH2PVco(0).ToArgb())
+        Dim file As String = IO.Path.Combine(AppDir, Hedar.ChartCH2PVFile)
+        Dim lines() As String = IO.File.ReadAllLines(file)
+        Assert.Equal(95, lines.Length)
+        Assert.Equal({"1,1971210", "0,9639167"}, lines.Take(2))
+        Assert.True(IO.File.GetAttributes(file).HasFlag(FileAttributes.ReadOnly))
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub ChartFilesAreReadBackAtTheStartAndNotWrittenInDemoMode()
+        Reset()
+        ' CH1 MV2 counts only on units with the second output (00C2 = 1).
+        Controllers("0 1", "0 00C2 0001", "1 00C2 0001")
+        RunSta(Sub() Start(False, Sub(m)
+                                       For n As Integer = 1 To 7
+                                           Dim cs As SubDisp_ChartSelect = OpenSeries(m, n)
+                                           pick = Color.FromArgb(n, 2 * n, 3 * n)
+                                           Unit(cs, n Mod 2).Checked = True
+                                           Swatch(cs, n Mod 2).PerformClick()
+                                           cs.BtnOK.PerformClick()
+                                       Next
+                                   End Sub, AddressOf PickColour))
+        For n As Integer = 1 To 7
+            Array.Clear(Arrays(n, "Check"), 0, 95)
+            Array.Clear(Arrays(n, "Color"), 0, 95)
+        Next
+        RunSta(Sub() Start(False, Sub(m)
+                                   End Sub))
+        For n As Integer = 1 To 7
+            Assert.Equal({If(n Mod 2 = 0, 1S, 0S), If(n Mod 2 = 1, 1S, 0S)}, Arrays(n, "Check").Cast(Of Short).Take(2))
+            Assert.Equal(RGB(n, 2 * n, 3 * n), Arrays(n, "Color")(n Mod 2))
+            Assert.Equal(Color.FromArgb(n, 2 * n, 3 * n).ToArgb(), CType(Arrays(n, "co")(n Mod 2), Color).ToArgb())
+        Next
+        Reset()
+        RunSta(Sub() Start(True, Sub(m)
+                                      Dim cs As SubDisp_ChartSelect = OpenSeries(m, 1)
+                                      Unit(cs, 3).Checked = True
+                                      cs.BtnOK.PerformClick()
+                                  End Sub))
+        Assert.Equal(1S, Hedar.CH1PVCheck(3))
+        Assert.False(IO.File.Exists(IO.Path.Combine(AppDir, Hedar.ChartCH1PVFile)))
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub ScaleButtonsTakeTheNewValueRedrawTheScalesAndSaveThem()
+        Reset()
+        RunSta(Sub() Start(False, Sub(m)
+                                       m.TabControl1.SelectedIndex = 2
+                                       entries.Enqueue("300")
+                                       m.Cmd_SH.PerformClick()
+                                       entries.Enqueue("2")
+                                       m.Cmd_Time.PerformClick()
+                                       m.Opt_03.PerformClick()
+                                       Assert.Equal({"300", "300", "150", "0"}, {m.Lbl_High1.Text, m.LblYS3.Text, m.LblYS2.Text, m.LblYS1.Text})
+                                       ' Long mode: 600 steps of 2 s a column of 27000/10.
+                                       Assert.Equal({"2", "0", "90", "900"}, {m.Lbl_T2.Text, m.LblXS1.Text, m.LblXS2.Text, m.LblXS11.Text})
+                                   End Sub, AddressOf EnterScale))
+        Dim saved() As String = IO.File.ReadAllText(IO.Path.Combine(AppDir, Hedar.DataFile1)).Split(","c).Select(Function(s) s.Trim()).ToArray()
+        Assert.Equal({"2", "2", "300", "0", "4", "0", "0"}, saved.Take(7))
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub ScaleDialogTakesOnlyWholeNumbersInItsRangeAndCancelKeepsTheValue()
+        Reset()
+        refused.Clear()
+        RunSta(Sub() Start(False, Sub(m)
+                                       m.TabControl1.SelectedIndex = 2
+                                       For Each entry As String In {"0", "10000", "abc", "5.5", "9999", "-2000", "9999", "-1999", "0", "61", "60", "1", "11", "10", Nothing}
+                                           entries.Enqueue(entry)
+                                       Next
+                                       For Each b As Button In {m.Cmd_SH, m.Cmd_SL, m.Cmd_Time, m.Cmd_Division, m.Cmd_SH}
+                                           b.PerformClick()
+                                       Next
+                                       Assert.Equal({"9999", "-1999", "60", "10"}, {m.Lbl_High1.Text, m.Lbl_Low1.Text, m.Lbl_T2.Text, m.Lbl_Division1.Text})
+                                       Assert.Equal({9999S, -1999S, 60S, 10S}, {Hedar.Chart_YSH, Hedar.Chart_YSL, Hedar.Chart_Xtime, Hedar.Chart_Y})
+                                   End Sub, AddressOf EnterScale))
+        Assert.Equal({"0", "10000", "abc", "5.5", "-2000", "9999", "0", "61", "1", "11"}, refused)
+        Reset()
+    End Sub
+
+End Class
