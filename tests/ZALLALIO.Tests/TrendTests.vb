@@ -206,4 +206,183 @@ Public Class TrendTests
         Reset()
     End Sub
 
+    Private Shared Function Res(ByVal name As String) As String
+        Return ZALLALIO.My.Resources.Resources.ResourceManager.GetString(name)
+    End Function
+
+    ' The rows of the logging file now, or none before it exists.
+    Private Shared Function Rows(ByVal file As String) As String()
+        If file = "" OrElse Not IO.File.Exists(file) Then Return New String() {}
+        Return IO.File.ReadAllLines(file)
+    End Function
+
+    ' Waits for cond while doing what Sub Main's loop does, which stands still while a check
+    ' runs inside it.
+    Private Shared Sub RunUntil(ByVal m As MainDisp, ByVal cond As Func(Of Boolean))
+        WaitFor(Function()
+                    m.MainDisplay()
+                    m.MailHistory()
+                    Return cond()
+                End Function)
+    End Sub
+
+    <Fact>
+    Sub TraceDrawsTheSelectedSeriesFromThePolledValues()
+        Reset()
+        ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 PV 300.
+        Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0080 012C")
+        RunSta(Sub() Start(False, Sub(m)
+                                       m.TabControl1.SelectedIndex = 2
+                                       Hedar.CH1PVCheck(0) = 1
+                                       Hedar.CH1PVCheck(1) = 1
+                                       Hedar.CH1SVCheck(0) = 1
+                                       entries.Enqueue("1")
+                                       m.Cmd_Time.PerformClick()
+                                       m.CmdTrace.PerformClick()
+                                       Assert.Equal({Res("msg495"), Res("Tracemsg001")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
+                                       Assert.False(m.GroupChart.Enabled)
+                                       RunUntil(m, Function() Hedar.Dotcount >= 5)
+                                       ' Scale 0..400 on 250 px: a value v is drawn (400 - v) / 1.6 from the top.
+                                       Assert.Equal({125.0F, 62.5F, 156.25F}, {Hedar.CH1PVY2(0, 4), Hedar.CH1PVY2(1, 4), Hedar.CH1SVY2(0, 4)})
+                                       Assert.Equal({False, False, False}, {Hedar.Dotcount_flg1(0, 4), Hedar.Dotcount_flg1(1, 4), Hedar.Dotcount_flg2(0, 4)})
+                                       m.CmdTrace.PerformClick()
+                                       Assert.Equal({Res("msg494"), Res("Tracemsg004")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
+                                       Assert.False(m.TimerChart.Enabled)
+                                       Assert.True(m.GroupChart.Enabled)
+                                   End Sub, AddressOf EnterScale))
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub LoggingWritesAHeaderAndARowPerStepUnderLogging()
+        Reset()
+        ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 MV 5.0 %.
+        Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0081 0032")
+        Dim file As String = ""
+        RunSta(Sub() Start(False, Sub(m)
+                                       m.TabControl1.SelectedIndex = 2
+                                       Hedar.CH1PVCheck(0) = 1
+                                       Hedar.CH1SVCheck(0) = 1
+                                       Hedar.CH1MVCheck(1) = 1
+                                       entries.Enqueue("1")
+                                       m.Cmd_Time.PerformClick()
+                                       m.CmdLogging.PerformClick()
+                                       Assert.Equal({Res("msg497"), Res("Tracemsg002")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
+                                       RunUntil(m, Function() Rows(m.LblLogging.Text).Length >= 4 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""200"",""150"",""5.0"""))
+                                       file = m.LblLogging.Text
+                                       m.CmdLogging.PerformClick()
+                                       Assert.Equal({Res("msg496"), Res("Tracemsg005")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
+                                       Assert.False(m.TimerChart.Enabled)
+                                   End Sub, AddressOf EnterScale))
+        Dim lines() As String = Rows(file)
+        Assert.Equal(IO.Path.Combine(AppDir, "Logging"), IO.Path.GetDirectoryName(file.Replace("\", "/")))
+        Assert.Equal("""" & Res("Tracemsg006") & """", lines(0))
+        Assert.Equal(String.Format("""{0}"",""{1}"",""{2}00_CH1PV"",""{2}00_CH1SV"",""{2}01_CH1MV""", Res("Tracemsg007"), Res("Tracemsg008"), Res("msg044")), lines(1))
+        ' Date, time and one value per column in each row.
+        Assert.All(lines.Skip(2), Sub(row) Assert.Equal(5, row.Split(","c).Length))
+        IO.File.Delete(file)
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub LoggingMarksUnderAndOverRangeAndLeavesMissingValuesEmpty()
+        Reset()
+        ' Unit 0: CH1 under range (0083 bit 200), CH2 over range (0093 bit 400); unit 1: CH1 PV 300.
+        Controllers("0 1", "0 0080 00C8", "0 0083 0200", "0 0093 0400", "1 0080 012C")
+        Dim file As String = ""
+        RunSta(Sub() Start(False, Sub(m)
+                                       m.TabControl1.SelectedIndex = 2
+                                       Hedar.CH1PVCheck(0) = 1
+                                       Hedar.CH2PVCheck(0) = 1
+                                       Hedar.CH1PVCheck(1) = 1
+                                       entries.Enqueue("1")
+                                       m.Cmd_Time.PerformClick()
+                                       m.CmdLogging.PerformClick()
+                                       RunUntil(m, Function() Rows(m.LblLogging.Text).Length > 2 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""'-----U"",""'-----D"",""300"""))
+                                       file = m.LblLogging.Text
+                                       ' The line goes dead: no unit answers any more.
+                                       Hedar.STDCom.PortClose()
+                                       RunUntil(m, Function() Rows(file).Last().EndsWith(","""","""","""""))
+                                       m.CmdLogging.PerformClick()
+                                   End Sub, AddressOf EnterScale))
+        IO.File.Delete(file)
+        Reset()
+    End Sub
+
+    <Fact>
+    Sub SaveAsCsvReadsTheSettingsOfEveryListedUnitIntoTheFile()
+        Reset()
+        ' CH1 SV (item 1, register 0001) of unit 0 is 200, of unit 1 300.
+        Controllers("0 1", "0 0001 00C8", "1 0001 012C")
+        Dim target As String = IO.Path.Combine(AppDir, "Setpara", "parameters.csv")
+        Dim saved As Boolean
+        IO.File.Delete(target)
+        RunSta(Sub() Start(False, Sub(m) m.SaveAsACsvFormatToolStripMenuItem.PerformClick(),
+                           Function(f)
+                               If MessageText(f) = Res("msg033") Then
+                                   saved = True
+                                   f.DialogResult = DialogResult.OK
+                               ElseIf f.GetType().Name = "DialogForm" Then
+                                   f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = target
+                                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                               Else
+                                   Return False
+                               End If
+                               Return True
+                           End Function))
+        Dim lines() As String = IO.File.ReadAllLines(target)
+        Assert.True(saved)
+        Assert.Equal("""" & Res("csvmsg001") & """", lines(0))
+        Assert.StartsWith("""" & Res("csvmsg002") & """,""", lines(1))
+        Assert.Equal(String.Format("""{0}"",""{1}00"",""{1}01"",", Res("csvmsg003"), Res("msg044")), lines(3))
+        Assert.Equal(String.Format("""CH1 {0}"",""200"",""300"",", Res("btn001")), lines(4))
+        IO.File.Delete(target)
+        Reset()
+    End Sub
+
+    ' Sends the next print of form's PrintForm1 to file (a PostScript page) as well.
+    Private Shared Sub PrintTo(ByVal pf As Microsoft.VisualBasic.PowerPacks.Printing.PrintForm, ByVal file As String)
+        pf.PrinterSettings.PrintToFile = True
+        pf.PrinterSettings.PrintFileName = file
+    End Sub
+
+    ' Answers a print dialog with OK.
+    Private Shared Function PrintOK(ByVal f As Form) As Boolean
+        If f.GetType().Name <> "DialogForm" Then Return False
+        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Return True
+    End Function
+
+    <Fact>
+    Sub PrintCommandsPrintTheMainWindowTheAlarmHistoryAndTheParameters()
+        Reset()
+        Dim files() As String = {"main.ps", "history.ps", "parameters.ps"}.Select(Function(n) IO.Path.Combine(AppDir, n)).ToArray()
+        For Each file As String In files
+            IO.File.Delete(file)
+        Next
+        RunSta(Sub() Start(False, Sub(m)
+                                       PrintTo(m.PrintForm1, files(0))
+                                       m.Menu_Print.PerformClick()
+                                       m.AlarmHistoryToolStripMenuItem.PerformClick()
+                                       Dim h As SubDisp_History = ZALLALIO.My.MyProject.Forms.SubDisp_History
+                                       PrintTo(h.PrintForm1, files(1))
+                                       h.PrintPToolStripMenuItem.PerformClick()
+                                       m.ParametersToolStripMenuItem.PerformClick()
+                                       Dim s As SubDisp_Set = ZALLALIO.My.MyProject.Forms.SubDisp_Set
+                                       WaitFor(Function() s.Visible)
+                                       PrintTo(s.PrintForm1, files(2))
+                                       s.PrintPToolStripMenuItem.PerformClick()
+                                   End Sub, AddressOf PrintOK))
+        ' One landscape page with the window's picture on it.
+        For Each file As String In files
+            Dim ps As String = IO.File.ReadAllText(file)
+            Dim media As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(ps, "%%DocumentMedia: \S+ (\d+) (\d+)")
+            Assert.Contains("%%Pages: 1", ps)
+            Assert.True(CInt(media.Groups(1).Value) > CInt(media.Groups(2).Value), file)
+            Assert.Contains("image", ps)
+            IO.File.Delete(file)
+        Next
+        Reset()
+    End Sub
+
 End Class
