@@ -1,5 +1,24 @@
-' PLACEHOLDER: to be written
+''' <summary>
+''' SettingDisp for item 62, a time kept in seconds and shown as minutes:seconds (MakeTextdata):
+''' minutes in Text_Time1 and seconds in Text_Time2, both cleared by the caller.
+''' </summary>
 Public Class SettingTime
-    Inherits System.Windows.Forms.Form
-    Friend Text_Time1 As New TextBox, Text_Time2 As New TextBox
+
+    ''' <summary>
+    ''' init_setdata writes the present value into SettingDisp, so this dialog shows it itself.
+    ''' </summary>
+    Private Sub SettingTime_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Label2.Text = MakeTextdata(SelCh3, 62)
+    End Sub
+
+    ''' <summary>
+    ''' Minutes * 60 + seconds; NaN unless both are numbers and the seconds lie in 0 to 59.
+    ''' </summary>
+    Protected Overrides Function Entry() As Double
+        If Not (IsNumeric(Text_Time1.Text) And IsNumeric(Text_Time2.Text)) OrElse Val(Text_Time2.Text) < 0 Or Val(Text_Time2.Text) >= 60 Then
+            Return Double.NaN
+        End If
+        Return Val(Text_Time1.Text) * 60 + Val(Text_Time2.Text)
+    End Function
+
 End Class
