@@ -9,42 +9,10 @@ Public Class TrendTests
     Private Shared ReadOnly entries As New Queue(Of String)
     Private Shared ReadOnly refused As New List(Of String)
 
-    ' Answers the start-up forms, the placeholders as well as the real ones: the serial settings
-    ' (demo or the stand-in on COM1), the question whether to pick units (No: all of them) and the
-    ' splash, whose placeholder never ends the wait.
-    Private Shared Function StartUp(ByVal f As Form, ByVal demo As Boolean) As Boolean
-        Select Case f.GetType().Name
-            Case "StartSelect"
-                f.Close()
-                Hedar.StartSelectflg = False
-                Hedar.StepEnd = True
-            Case "SubDisp_Com"
-                f.Close()
-                Hedar.Demoflg = demo
-                Hedar.CommPort = "COM1"
-                Hedar.Speed = "9600"
-                Hedar.Databit = "7"
-                Hedar.Parity = "EVEN"
-                Hedar.Stopbit = "1"
-                Hedar.Send = "0"
-                Hedar.StepEnd = True
-            Case "Opning"
-                If Hedar.CommState = 0 Then Hedar.StepEnd = True
-            Case Else
-                If MessageText(f) <> ZALLALIO.My.Resources.Resources.msg017 Then Return False
-                f.DialogResult = DialogResult.No
-        End Select
-        Return True
-    End Function
-
-    ' Runs Sub Main with the start-up answered; answer sees every other form, check runs on the
-    ' main window once it is up.
+    ' Runs Sub Main, the start answered as StartupTests does (demo or not, all units); answer sees
+    ' every form first, check runs on the main window once it is up.
     Private Shared Sub Start(ByVal demo As Boolean, ByVal check As Action(Of MainDisp), Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
-        ' Mono attaches a timer only to a thread that has a message queue, and DoEvents makes
-        ' one; WaitData, the start's progress count, only ever grows within one process.
-        Application.DoEvents()
-        Hedar.WaitData = 0
-        Using Watch(Function(f As Form) StartUp(f, demo) OrElse (answer IsNot Nothing AndAlso answer(f)))
+        Using Watch(Function(f As Form) (answer IsNot Nothing AndAlso answer(f)) OrElse StartupTests.Answer(f, demo, Nothing))
             RunMain(Sub() check(ZALLALIO.My.MyProject.Forms.MainDisp))
         End Using
     End Sub
@@ -150,8 +118,14 @@ Public Class TrendTests
             Array.Clear(Arrays(n, "Check"), 0, 95)
             Array.Clear(Arrays(n, "Color"), 0, 95)
         Next
+        ' A new start that sets the units up anew and keeps the files.
+        StartupTests.Fresh("0 1", keepSaved:=True)
         RunSta(Sub() Start(False, Sub(m)
-                                   End Sub))
+                                  End Sub, Function(f)
+                                               If Not TypeOf f Is StartSelect Then Return False
+                                               CType(f, StartSelect).BtnNew.PerformClick()
+                                               Return True
+                                           End Function))
         For n As Integer = 1 To 7
             Assert.Equal({If(n Mod 2 = 0, 1S, 0S), If(n Mod 2 = 1, 1S, 0S)}, Arrays(n, "Check").Cast(Of Short).Take(2))
             Assert.Equal(RGB(n, 2 * n, 3 * n), Arrays(n, "Color")(n Mod 2))
@@ -226,18 +200,23 @@ Public Class TrendTests
                 End Function)
     End Sub
 
+    ' The Trace tab with a step every second, set through the Interval button.
+    Private Shared Sub EverySecond(ByVal m As MainDisp)
+        m.TabControl1.SelectedIndex = 2
+        entries.Enqueue("1")
+        m.Cmd_Time.PerformClick()
+    End Sub
+
     <Fact>
     Sub TraceDrawsTheSelectedSeriesFromThePolledValues()
         Reset()
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0080 012C")
         RunSta(Sub() Start(False, Sub(m)
-                                       m.TabControl1.SelectedIndex = 2
+                                       EverySecond(m)
                                        Hedar.CH1PVCheck(0) = 1
                                        Hedar.CH1PVCheck(1) = 1
                                        Hedar.CH1SVCheck(0) = 1
-                                       entries.Enqueue("1")
-                                       m.Cmd_Time.PerformClick()
                                        m.CmdTrace.PerformClick()
                                        Assert.Equal({Res("msg495"), Res("Tracemsg001")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
                                        Assert.False(m.GroupChart.Enabled)
@@ -260,12 +239,10 @@ Public Class TrendTests
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0081 0032")
         Dim file As String = ""
         RunSta(Sub() Start(False, Sub(m)
-                                       m.TabControl1.SelectedIndex = 2
+                                       EverySecond(m)
                                        Hedar.CH1PVCheck(0) = 1
                                        Hedar.CH1SVCheck(0) = 1
                                        Hedar.CH1MVCheck(1) = 1
-                                       entries.Enqueue("1")
-                                       m.Cmd_Time.PerformClick()
                                        m.CmdLogging.PerformClick()
                                        Assert.Equal({Res("msg497"), Res("Tracemsg002")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
                                        RunUntil(m, Function() Rows(m.LblLogging.Text).Length >= 4 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""200"",""150"",""5.0"""))
@@ -291,12 +268,10 @@ Public Class TrendTests
         Controllers("0 1", "0 0080 00C8", "0 0083 0200", "0 0093 0400", "1 0080 012C")
         Dim file As String = ""
         RunSta(Sub() Start(False, Sub(m)
-                                       m.TabControl1.SelectedIndex = 2
+                                       EverySecond(m)
                                        Hedar.CH1PVCheck(0) = 1
                                        Hedar.CH2PVCheck(0) = 1
                                        Hedar.CH1PVCheck(1) = 1
-                                       entries.Enqueue("1")
-                                       m.Cmd_Time.PerformClick()
                                        m.CmdLogging.PerformClick()
                                        RunUntil(m, Function() Rows(m.LblLogging.Text).Length > 2 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""'-----U"",""'-----D"",""300"""))
                                        file = m.LblLogging.Text
