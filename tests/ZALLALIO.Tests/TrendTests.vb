@@ -1,6 +1,7 @@
 ' Trend chart, logging, CSV export of the parameters and printing (issue 5), each run from the
 ' program's start with the Shinkocomm stand-in or in demo mode.
 Public Class TrendTests
+    Implements IDisposable
 
     ' Series of ChartSelect 1..7, as the names of their Hedar arrays and files begin.
     Private Shared ReadOnly Series() As String = {"CH1PV", "CH1SV", "CH1MV", "CH1MV2", "CH2PV", "CH2SV", "CH2MV"}
@@ -8,6 +9,29 @@ Public Class TrendTests
     Private Shared pick As Color
     Private Shared ReadOnly entries As New Queue(Of String)
     Private Shared ReadOnly refused As New List(Of String)
+    Private ReadOnly filesBefore As String()
+
+    Public Sub New()
+        Reset()
+        ' Module Hedar keeps the status bits that an earlier test's units had.
+        For Each a As Array In New Array() {Hedar.MonCH1STATUS, Hedar.MonCH1STATUS2, Hedar.MonCH2STATUS, Hedar.MonCH2STATUS2}
+            Array.Clear(a, 0, a.Length)
+        Next
+        filesBefore = Written()
+    End Sub
+
+    ' Removes what the test wrote: logs, history, CSV, printed pages, the register file.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As String In Written().Except(filesBefore)
+            IO.File.SetAttributes(f, FileAttributes.Normal)
+            IO.File.Delete(f)
+        Next
+        Reset()
+    End Sub
+
+    Private Shared Function Written() As String()
+        Return Directory.GetFiles(AppDir, "*", SearchOption.AllDirectories).Where(Function(f) Not f.EndsWith(".dat")).ToArray()
+    End Function
 
     ' Runs Sub Main, the start answered as StartupTests does (demo or not, all units); answer sees
     ' every form first, check runs on the main window once it is up.
@@ -75,7 +99,6 @@ Public Class TrendTests
 
     <Fact>
     Sub SeriesDialogSetsTheUnitsAndColoursOfTheSeriesItIsShownFor()
-        Reset()
         pick = Color.FromArgb(10, 20, 30)
         RunSta(Sub() Start(False, Sub(m)
                                        Dim cs As SubDisp_ChartSelect = OpenSeries(m, 2)
@@ -97,12 +120,10 @@ Public Class TrendTests
         Assert.Equal(95, lines.Length)
         Assert.Equal({"1,1971210", "0,9639167"}, lines.Take(2))
         Assert.True(IO.File.GetAttributes(file).HasFlag(FileAttributes.ReadOnly))
-        Reset()
     End Sub
 
     <Fact>
     Sub ChartFilesAreReadBackAtTheStartAndNotWrittenInDemoMode()
-        Reset()
         ' CH1 MV2 counts only on units with the second output (00C2 = 1).
         Controllers("0 1", "0 00C2 0001", "1 00C2 0001")
         RunSta(Sub() Start(False, Sub(m)
@@ -139,12 +160,10 @@ Public Class TrendTests
                                   End Sub))
         Assert.Equal(1S, Hedar.CH1PVCheck(3))
         Assert.False(IO.File.Exists(IO.Path.Combine(AppDir, Hedar.ChartCH1PVFile)))
-        Reset()
     End Sub
 
     <Fact>
     Sub ScaleButtonsTakeTheNewValueRedrawTheScalesAndSaveThem()
-        Reset()
         RunSta(Sub() Start(False, Sub(m)
                                        m.TabControl1.SelectedIndex = 2
                                        entries.Enqueue("300")
@@ -158,12 +177,10 @@ Public Class TrendTests
                                    End Sub, AddressOf EnterScale))
         Dim saved() As String = IO.File.ReadAllText(IO.Path.Combine(AppDir, Hedar.DataFile1)).Split(","c).Select(Function(s) s.Trim()).ToArray()
         Assert.Equal({"2", "2", "300", "0", "4", "0", "0"}, saved.Take(7))
-        Reset()
     End Sub
 
     <Fact>
     Sub ScaleDialogTakesOnlyWholeNumbersInItsRangeAndCancelKeepsTheValue()
-        Reset()
         refused.Clear()
         RunSta(Sub() Start(False, Sub(m)
                                        m.TabControl1.SelectedIndex = 2
@@ -177,7 +194,6 @@ Public Class TrendTests
                                        Assert.Equal({9999S, -1999S, 60S, 10S}, {Hedar.Chart_YSH, Hedar.Chart_YSL, Hedar.Chart_Xtime, Hedar.Chart_Y})
                                    End Sub, AddressOf EnterScale))
         Assert.Equal({"0", "10000", "abc", "5.5", "-2000", "9999", "0", "61", "1", "11"}, refused)
-        Reset()
     End Sub
 
     Private Shared Function Res(ByVal name As String) As String
@@ -209,7 +225,6 @@ Public Class TrendTests
 
     <Fact>
     Sub TraceDrawsTheSelectedSeriesFromThePolledValues()
-        Reset()
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0080 012C")
         RunSta(Sub() Start(False, Sub(m)
@@ -229,12 +244,10 @@ Public Class TrendTests
                                        Assert.False(m.TimerChart.Enabled)
                                        Assert.True(m.GroupChart.Enabled)
                                    End Sub, AddressOf EnterScale))
-        Reset()
     End Sub
 
     <Fact>
     Sub LoggingWritesAHeaderAndARowPerStepUnderLogging()
-        Reset()
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 MV 5.0 %.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0081 0032")
         Dim file As String = ""
@@ -257,14 +270,12 @@ Public Class TrendTests
         Assert.Equal(String.Format("""{0}"",""{1}"",""{2}00_CH1PV"",""{2}00_CH1SV"",""{2}01_CH1MV""", Res("Tracemsg007"), Res("Tracemsg008"), Res("msg044")), lines(1))
         ' Date, time and one value per column in each row.
         Assert.All(lines.Skip(2), Sub(row) Assert.Equal(5, row.Split(","c).Length))
-        IO.File.Delete(file)
-        Reset()
     End Sub
 
     <Fact>
     Sub LoggingMarksUnderAndOverRangeAndLeavesMissingValuesEmpty()
-        Reset()
-        ' Unit 0: CH1 under range (0083 bit 200), CH2 over range (0093 bit 400); unit 1: CH1 PV 300.
+        ' Unit 0: CH1 over range (0083 bit 200, marked U), CH2 under range (0093 bit 400, marked D);
+        ' unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0083 0200", "0 0093 0400", "1 0080 012C")
         Dim file As String = ""
         RunSta(Sub() Start(False, Sub(m)
@@ -280,13 +291,10 @@ Public Class TrendTests
                                        RunUntil(m, Function() Rows(file).Last().EndsWith(","""","""","""""))
                                        m.CmdLogging.PerformClick()
                                    End Sub, AddressOf EnterScale))
-        IO.File.Delete(file)
-        Reset()
     End Sub
 
     <Fact>
     Sub SaveAsCsvReadsTheSettingsOfEveryListedUnitIntoTheFile()
-        Reset()
         ' CH1 SV (item 1, register 0001) of unit 0 is 200, of unit 1 300.
         Controllers("0 1", "0 0001 00C8", "1 0001 012C")
         Dim target As String = IO.Path.Combine(AppDir, "Setpara", "parameters.csv")
@@ -311,8 +319,6 @@ Public Class TrendTests
         Assert.StartsWith("""" & Res("csvmsg002") & """,""", lines(1))
         Assert.Equal(String.Format("""{0}"",""{1}00"",""{1}01"",", Res("csvmsg003"), Res("msg044")), lines(3))
         Assert.Equal(String.Format("""CH1 {0}"",""200"",""300"",", Res("btn001")), lines(4))
-        IO.File.Delete(target)
-        Reset()
     End Sub
 
     ' Sends the next print of form's PrintForm1 to file (a PostScript page) as well.
@@ -330,11 +336,7 @@ Public Class TrendTests
 
     <Fact>
     Sub PrintCommandsPrintTheMainWindowTheAlarmHistoryAndTheParameters()
-        Reset()
         Dim files() As String = {"main.ps", "history.ps", "parameters.ps"}.Select(Function(n) IO.Path.Combine(AppDir, n)).ToArray()
-        For Each file As String In files
-            IO.File.Delete(file)
-        Next
         RunSta(Sub() Start(False, Sub(m)
                                        PrintTo(m.PrintForm1, files(0))
                                        m.Menu_Print.PerformClick()
@@ -355,9 +357,7 @@ Public Class TrendTests
             Assert.Contains("%%Pages: 1", ps)
             Assert.True(CInt(media.Groups(1).Value) > CInt(media.Groups(2).Value), file)
             Assert.Contains("image", ps)
-            IO.File.Delete(file)
         Next
-        Reset()
     End Sub
 
 End Class
