@@ -20,12 +20,15 @@ Public Class TrendTests
         filesBefore = Written()
     End Sub
 
-    ' Removes what the test wrote: logs, history, CSV, printed pages, the register file.
+    ' Removes what the test wrote (logs, history, CSV, printed pages, the register file) and
+    ' leaves the Monitor tab shown and no parameter window loaded, as a new process starts.
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As String In Written().Except(filesBefore)
             IO.File.SetAttributes(f, FileAttributes.Normal)
             IO.File.Delete(f)
         Next
+        Hedar.tabNo1 = 0
+        Hedar.Subdisp_SetFormLoad = False
         Reset()
     End Sub
 
