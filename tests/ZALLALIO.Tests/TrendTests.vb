@@ -219,11 +219,15 @@ Public Class TrendTests
                 End Function)
     End Sub
 
-    ' The Trace tab with a step every second, set through the Interval button.
-    Private Shared Sub EverySecond(ByVal m As MainDisp)
+    ' The Trace tab with a step every second (set through the Interval button) and the series of
+    ' the units given selected, e.g. "CH1PV 0".
+    Private Shared Sub EverySecond(ByVal m As MainDisp, ByVal ParamArray selected() As String)
         m.TabControl1.SelectedIndex = 2
         entries.Enqueue("1")
         m.Cmd_Time.PerformClick()
+        For Each s As String In selected
+            Arrays(Array.IndexOf(Series, s.Split(" "c)(0)) + 1, "Check").SetValue(1S, CInt(s.Split(" "c)(1)))
+        Next
     End Sub
 
     <Fact>
@@ -231,10 +235,7 @@ Public Class TrendTests
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0080 012C")
         RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m)
-                                       Hedar.CH1PVCheck(0) = 1
-                                       Hedar.CH1PVCheck(1) = 1
-                                       Hedar.CH1SVCheck(0) = 1
+                                       EverySecond(m, "CH1PV 0", "CH1PV 1", "CH1SV 0")
                                        m.CmdTrace.PerformClick()
                                        Assert.Equal({Res("msg495"), Res("Tracemsg001")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
                                        Assert.False(m.GroupChart.Enabled)
@@ -255,10 +256,7 @@ Public Class TrendTests
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0081 0032")
         Dim file As String = ""
         RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m)
-                                       Hedar.CH1PVCheck(0) = 1
-                                       Hedar.CH1SVCheck(0) = 1
-                                       Hedar.CH1MVCheck(1) = 1
+                                       EverySecond(m, "CH1PV 0", "CH1SV 0", "CH1MV 1")
                                        m.CmdLogging.PerformClick()
                                        Assert.Equal({Res("msg497"), Res("Tracemsg002")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
                                        RunUntil(m, Function() Rows(m.LblLogging.Text).Length >= 4 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""200"",""150"",""5.0"""))
@@ -282,10 +280,7 @@ Public Class TrendTests
         Controllers("0 1", "0 0080 00C8", "0 0083 0200", "0 0093 0400", "1 0080 012C")
         Dim file As String = ""
         RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m)
-                                       Hedar.CH1PVCheck(0) = 1
-                                       Hedar.CH2PVCheck(0) = 1
-                                       Hedar.CH1PVCheck(1) = 1
+                                       EverySecond(m, "CH1PV 0", "CH2PV 0", "CH1PV 1")
                                        m.CmdLogging.PerformClick()
                                        RunUntil(m, Function() Rows(m.LblLogging.Text).Length > 2 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""'-----U"",""'-----D"",""300"""))
                                        file = m.LblLogging.Text
