@@ -32,16 +32,21 @@ Public Class SettingDisp
     End Function
 
     ''' <summary>
-    ''' An entry inside the range becomes the raw value of SetNo and the dialog closes. Any other
-    ''' entry is refused with msg077 and the dialog stays open.
+    ''' OK closes the dialog once Accept has taken the entry; a refused entry keeps it open.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
-        If SetItemValue(Entry()) Then
-            Me.Close()
-        Else
-            ChangeData.Text = My.Resources.msg077
-        End If
+        If Accept() Then Me.Close()
     End Sub
+
+    ''' <summary>
+    ''' An entry inside the range becomes the raw value of SetNo. Any other entry is refused with
+    ''' msg077. SettingDisp1 stores its entry elsewhere.
+    ''' </summary>
+    Protected Overridable Function Accept() As Boolean
+        If SetItemValue(Entry()) Then Return True
+        ChangeData.Text = My.Resources.msg077
+        Return False
+    End Function
 
     ''' <summary>
     ''' Closes without changing anything.

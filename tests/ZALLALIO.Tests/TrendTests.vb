@@ -89,12 +89,12 @@ Public Class TrendTests
         Do While entries.Count > 0
             Dim entry As String = entries.Dequeue()
             If entry Is Nothing Then
-                d.BtnCancel.PerformClick()
+                d.Button2.PerformClick()
                 Exit Do
             End If
             d.DispSetdata.Text = entry
-            d.BtnOK.PerformClick()
-            If d.DialogResult = DialogResult.OK Then Exit Do
+            d.Button1.PerformClick()
+            If Not d.Visible Then Exit Do
             refused.Add(entry & If(d.ChangeData.Text = "", " silently", ""))
         Loop
         Return True
