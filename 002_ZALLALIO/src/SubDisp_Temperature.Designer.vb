@@ -21,7 +21,6 @@ Partial Class SubDisp_Temperature
         Me.ColumnUnit = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.BtnOK = New System.Windows.Forms.Button()
         Me.BtnCancel = New System.Windows.Forms.Button()
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -77,10 +76,6 @@ Partial Class SubDisp_Temperature
         Me.BtnCancel.Text = "Cancel"
         Me.BtnCancel.UseVisualStyleBackColor = True
         '
-        'Timer1
-        '
-        Me.Timer1.Interval = 200
-        '
         'SubDisp_Temperature
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
@@ -104,5 +99,4 @@ Partial Class SubDisp_Temperature
     Friend WithEvents ColumnUnit As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents BtnOK As System.Windows.Forms.Button
     Friend WithEvents BtnCancel As System.Windows.Forms.Button
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
 End Class

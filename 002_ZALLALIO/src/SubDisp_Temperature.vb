@@ -16,15 +16,15 @@ Public Class SubDisp_Temperature
             DataGridView1.Rows.Add(Format(i, "00"), Chname(i), "")
         Next
         ShowUnits()
-        Timer1.Start()
     End Sub
 
-    ' The menu sets CH2flg and calls Show again while the form may be open: the other channel's
-    ' units then take the place of these.
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If ShownCH2 <> CH2flg Then
-            ShowUnits()
-        End If
+    ''' <summary>
+    ''' The menu sets CH2flg and calls Show again while the form may be open: the other channel's
+    ''' units then take the place of these.
+    ''' </summary>
+    Public Shadows Sub Show()
+        If Me.Visible Then ShowUnits()
+        MyBase.Show()
     End Sub
 
     Private Sub ShowUnits()
