@@ -2,47 +2,13 @@
 ' history, mail on alarms, unit names, user units and the about box, each run from Sub Main
 ' against the Shinkocomm stand-in with the registers given here.
 Public Class MonitoringTests
-    Implements IDisposable
-
-    Private ReadOnly historyBefore As String()
-
-    Public Sub New()
-        Reset()
-        ' Module Hedar keeps its state between tests; these are the parts the jobs below read
-        ' before the first poll sets them.
-        Array.Clear(Hedar.ErrSW, 0, Hedar.ErrSW.Length)
-        Array.Clear(Hedar.MailSelect, 0, Hedar.MailSelect.Length)
-        Array.Clear(Hedar.MailUser, 0, Hedar.MailUser.Length)
-        For Each a As Array In New Array() {Hedar.MonCH1STATUS, Hedar.MonCH1STATUS2, Hedar.MonCH2STATUS, Hedar.MonCH2STATUS2}
-            Array.Clear(a, 0, a.Length)
-        Next
-        Hedar.ALMCnt = 0
-        historyBefore = HistoryFiles()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As String In HistoryFiles().Except(historyBefore)
-            File.SetAttributes(f, FileAttributes.Normal)
-            File.Delete(f)
-        Next
-        Reset()
-    End Sub
-
-    Private Shared Function HistoryFiles() As String()
-        Dim dir As String = IO.Path.Combine(AppDir, "History")
-        If Not Directory.Exists(dir) Then Return New String() {}
-        Return Directory.GetFiles(dir)
-    End Function
+    Inherits FirstRun
 
     Private Shared ReadOnly Property Main() As MainDisp
         Get
-            Return ZALLALIO.My.MyProject.Forms.MainDisp
+            Return Forms.MainDisp
         End Get
     End Property
-
-    Private Shared Function Res(ByVal name As String) As String
-        Return ZALLALIO.My.Resources.Resources.ResourceManager.GetString(name)
-    End Function
 
     ' Register lines for unit u with both channels of input type 30 scaled 0..1000 (PV shown
     ' from -10 to 1100), then the given pairs of register and value.
@@ -54,110 +20,45 @@ Public Class MonitoringTests
         Return s
     End Function
 
-    ' Runs the program from Sub Main with the stand-in's units and registers, and calls check
-    ' once the main window polls. The start-up forms are answered as a user would: the serial
-    ' settings dialog (a real SubDisp_Com or its placeholder) gets the default settings, set
-    ' here with StepEnd, and is hidden; msg017 is answered No (all units polled); the splash
-    ' gets StepEnd while communicate waits for it, in case it does not set it itself.
-    Private Shared Sub Start(ByVal units As String, ByVal registers As String, ByVal check As Action)
-        Dim file As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(file, registers)
-        Environment.SetEnvironmentVariable("SHINKOCOMM_UNITS", units)
-        Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", file)
-        ' A new process would start with these at 0: the start's progress count and the shown tab.
-        Hedar.WaitData = 0
-        Hedar.tabNo1 = 0
-        Try
-            RunSta(Sub()
-                       ' Mono attaches a timer to a thread's message queue only if the queue
-                       ' exists when the timer starts; on any UI thread but the first, the first
-                       ' DoEvents makes it.
-                       Application.DoEvents()
-                       Using Watch(AddressOf AnswerStart)
-                           RunMain(check)
-                       End Using
-                   End Sub)
-        Finally
-            IO.File.Delete(file)
-        End Try
-    End Sub
-
-    Private Shared Function AnswerStart(ByVal f As Form) As Boolean
-        Select Case f.GetType().Name
-            Case "SubDisp_Com"
-                Hedar.CommPort = "COM1"
-                Hedar.Speed = "9600"
-                Hedar.Databit = "7"
-                Hedar.Parity = "EVEN"
-                Hedar.Stopbit = "1"
-                Hedar.Send = "0"
-                Hedar.StepEnd = True
-                f.Hide()
-                Return True
-            Case "Opning"
-                If Hedar.CommState = 0 Then Hedar.StepEnd = True
-                Return True
-        End Select
-        If MessageText(f) = ZALLALIO.My.Resources.Resources.msg017 Then
-            f.DialogResult = DialogResult.No
-            Return True
-        End If
-        Return False
-    End Function
-
-    ' Runs the program's main loop (MainDisplay, MailHistory, messages) until cond holds.
-    Private Shared Sub Until(ByVal cond As Func(Of Boolean))
-        WaitFor(Function()
-                    Main.MainDisplay()
-                    Main.MailHistory()
-                    Return cond()
-                End Function)
-    End Sub
-
     Private Shared Function Cell(ByVal row As Integer, ByVal col As Integer) As String
         Return CStr(Main.DataGridView1.Rows(row).Cells(col).Value)
     End Function
-
-    ' Writes a register of a unit in the stand-in, as a controller's own change would be seen.
-    Private Shared Sub SetRegister(ByVal unit As Integer, ByVal item As Integer, ByVal value As Integer)
-        Hedar.STDCom.RWcomm(ChrW(32 + unit), " ", "P", item.ToString("X4"), (value And &HFFFF).ToString("X4"))
-    End Sub
 
     <Fact>
     Public Sub OverviewListShowsEachUnitByChannelAndPage()
         ' Unit 0: outputs OUT1/OUT2 (CNTBLK1 1), input block 4 (state msg399, msg390), CH2 output
         ' on (status bit 1: the OUT2 lamp).
-        Start("0 1 25", Regs(0, &H80, 200, &H82, 300, &H90, 400, &H92, 450, &HC0, 4, &HC2, 1, &H93, 1) & Regs(1, &H80, 100) & Regs(25, &H80, 50),
-              Sub()
+        Controllers("0 1 25", Regs(0, &H80, 200, &H82, 300, &H90, 400, &H92, 450, &HC0, 4, &HC2, 1, &H93, 1) & Regs(1, &H80, 100) & Regs(25, &H80, 50))
+        Start(Sub()
                   ' Both channels: two rows a unit, ten units a page.
-                  Until(Function() Cell(0, 2) = "200" AndAlso Cell(1, 2) = "400")
+                  RunUntil(Function() Cell(0, 2) = "200" AndAlso Cell(1, 2) = "400")
                   Assert.Equal(New String() {Hedar.Chname(0), Res("msg399") & ", " & Res("msg390"), "300", "450", Hedar.Chname(1)},
                                New String() {Cell(0, 0), Cell(0, 1), Cell(0, 3), Cell(1, 3), Cell(2, 0)})
                   Main.RBtnChannel2.PerformClick()
-                  Until(Function() Cell(0, 2) = "400" AndAlso Cell(0, 3) = "450")
+                  RunUntil(Function() Cell(0, 2) = "400" AndAlso Cell(0, 3) = "450")
                   Assert.Equal(Hedar.co8, Main.DataGridView1.Rows(0).Cells(MainDisp.OUT2).Style.BackColor)
                   ' One channel: one row a unit, twenty units a page; unit 25 is row 5 of page 1.
                   Main.RBtnChannel1.PerformClick()
-                  Until(Function() Cell(1, 0) = Hedar.Chname(1) AndAlso Cell(1, 2) = "100")
+                  RunUntil(Function() Cell(1, 0) = Hedar.Chname(1) AndAlso Cell(1, 2) = "100")
                   Main.TabCHNo.SelectedIndex = 1
-                  Until(Function() Cell(5, 0) = Hedar.Chname(25) AndAlso Cell(5, 2) = "50" AndAlso Cell(0, 0) = "")
+                  RunUntil(Function() Cell(5, 0) = Hedar.Chname(25) AndAlso Cell(5, 2) = "50" AndAlso Cell(0, 0) = "")
               End Sub)
     End Sub
 
     <Fact>
     Public Sub BarGraphsShowScaleValueAndBarHeight()
-        Start("0 1", Regs(0, &H80, 200, &H90, 400) & Regs(1, &H80, 100),
-              Sub()
+        Controllers("0 1", Regs(0, &H80, 200, &H90, 400) & Regs(1, &H80, 100))
+        Start(Sub()
                   Main.RBtnBargraph.PerformClick()
                   ' Pairs: the bars are 130 high, so 200 and 400 of 0..1000 are 26 and 52.
-                  Until(Function() Main.BGraph2(0).CH1LCrtVal.Text = "200" AndAlso Main.BGraph2(0).CH2LCrtVal.Text = "400")
+                  RunUntil(Function() Main.BGraph2(0).CH1LCrtVal.Text = "200" AndAlso Main.BGraph2(0).CH2LCrtVal.Text = "400")
                   With Main.BGraph2(0)
                       Assert.Equal(New Object() {"00", "1000", "0", "1000", "0", 26, 52},
                                    New Object() {.GroupBox1.Text, .LMax.Text, .LMin.Text, .LMax2.Text, .LMin2.Text, .LBar.Height, .LBar2.Height})
                   End With
                   ' One channel: the bar is 150 high, so 100 is 15, standing on the bottom (164).
                   Main.RBtnChannel1.PerformClick()
-                  Until(Function() Main.BGraph(1).Visible AndAlso Main.BGraph(1).LCrtVal.Text = "100")
+                  RunUntil(Function() Main.BGraph(1).Visible AndAlso Main.BGraph(1).LCrtVal.Text = "100")
                   With Main.BGraph(1)
                       Assert.Equal(New Object() {"01", "1000", "0", 15, 164},
                                    New Object() {.GroupBox1.Text, .LMax.Text, .LMin.Text, .LBar.Height, .LBar.Bottom})
@@ -168,11 +69,11 @@ Public Class MonitoringTests
     <Fact>
     Public Sub UnitDetailShowsTheUnitPickedByName()
         ' Unit 25 is the third name in the combo: it is found by its name, not its position.
-        Start("0 1 25", Regs(0) & Regs(1) & Regs(25, &H80, 50, &H81, 500, &H82, 75, &H90, 60, &H92, 80, &H93, &H100, &H11, 800),
-              Sub()
+        Controllers("0 1 25", Regs(0) & Regs(1) & Regs(25, &H80, 50, &H81, 500, &H82, 75, &H90, 60, &H92, 80, &H93, &H100, &H11, 800))
+        Start(Sub()
                   Main.TabControl1.SelectedIndex = 1
                   Main.CmbCH.SelectedIndex = 2
-                  Until(Function() Main.LblCH1PV.Text = "50" AndAlso Main.Lbl_LOOP2.BackColor = Color.Red)
+                  RunUntil(Function() Main.LblCH1PV.Text = "50" AndAlso Main.Lbl_LOOP2.BackColor = Color.Red)
                   Assert.Equal(25, Hedar.SelCh)
                   Assert.Equal(New Object() {"75", "60", "80", 55, "800"},
                                New Object() {Main.LblCH1SV.Text, Main.LblCH2PV.Text, Main.LblCH2SV.Text, Main.ProgressBar1.Value, Main.Lbls(17).Text})
@@ -181,24 +82,24 @@ Public Class MonitoringTests
 
     <Fact>
     Public Sub PollingShowsRegisterChangesAndMarksAUnitThatStopsAnswering()
-        Start("0 1", Regs(0, &H80, 200) & Regs(1, &H80, 100),
-              Sub()
+        Controllers("0 1", Regs(0, &H80, 200) & Regs(1, &H80, 100))
+        Start(Sub()
                   Main.RBtnChannel1.PerformClick()
-                  Until(Function() Cell(0, 2) = "200")
+                  RunUntil(Function() Cell(0, 2) = "200")
                   SetRegister(0, &H80, 321)
                   SetRegister(1, &H83, 1)
-                  Until(Function() Cell(0, 2) = "321" AndAlso Main.DataGridView1.Rows(1).Cells(MainDisp.OUT1).Style.BackColor = Hedar.co7)
+                  RunUntil(Function() Cell(0, 2) = "321" AndAlso Main.DataGridView1.Rows(1).Cells(MainDisp.OUT1).Style.BackColor = Hedar.co7)
                   ' A unit that failed 10 s ago, across the wrap of the millisecond counter, is past
                   ' its 5 s warm-up; one that failed 1 s ago is not.
                   Hedar.Timer1_Com_count(0) = Environment.TickCount + 4294967296.0# - 10000
                   Hedar.Timer1_Com_count(1) = Environment.TickCount + 4294967296.0# - 1000
                   Hedar.TracePowerAcessflg(0) = -1
                   Hedar.TracePowerAcessflg(1) = -1
-                  Until(Function() Hedar.TracePowerAcessflg(0) = 1)
+                  RunUntil(Function() Hedar.TracePowerAcessflg(0) = 1)
                   Assert.Equal(-1S, Hedar.TracePowerAcessflg(1))
                   ' The line goes silent: each unit is marked -1, shown as not answering and logged.
                   Hedar.STDCom.PortClose()
-                  Until(Function() Cell(0, 1) = Res("Errmsg001") AndAlso Cell(1, 1) = Res("Errmsg001"))
+                  RunUntil(Function() Cell(0, 1) = Res("Errmsg001") AndAlso Cell(1, 1) = Res("Errmsg001"))
                   Assert.Equal(New Object() {-1S, -1S, Hedar.co9, "NG"},
                                New Object() {Hedar.Devicechk(0), Hedar.Devicechk(1), Main.DataGridView1.Rows(1).Cells(0).Style.BackColor, Main.ToolStripStatusLabel1.Text})
                   Assert.Equal(2, File.ReadAllLines(Hedar.historyname).Count(Function(l) l.EndsWith("""" & Res("Mailmsg041") & """")))
@@ -207,15 +108,15 @@ Public Class MonitoringTests
 
     <Fact>
     Public Sub AlarmHistoryListsRaisedAndClearedAlarmsUntilCleared()
-        Start("0", Regs(0),
-              Sub()
+        Controllers("0", Regs(0))
+        Start(Sub()
                   ' CH1 over range raised (history code 1), then cleared (code 16).
                   SetRegister(0, &H83, &H200)
-                  Until(Function() Hedar.ALMCnt = 1)
+                  RunUntil(Function() Hedar.ALMCnt = 1)
                   SetRegister(0, &H83, 0)
-                  Until(Function() Hedar.ALMCnt = 2)
+                  RunUntil(Function() Hedar.ALMCnt = 2)
                   Main.AlarmHistoryToolStripMenuItem.PerformClick()
-                  Dim history As SubDisp_History = ZALLALIO.My.MyProject.Forms.SubDisp_History
+                  Dim history As SubDisp_History = Forms.SubDisp_History
                   Dim row As Func(Of Integer, String()) = Function(r) Enumerable.Range(0, 4).Select(Function(c) CStr(history.DataGridView1.Rows(r).Cells(c).Value)).ToArray()
                   Assert.True(history.Visible)
                   Assert.Equal(New String() {Hedar.Chname(0), Res("Mailmsg016"), Hedar.Chname(0), Res("Mailmsg001")}, {row(0)(2), row(0)(3), row(1)(2), row(1)(3)})
@@ -229,10 +130,10 @@ Public Class MonitoringTests
     <Fact>
     Public Sub MailGoesToTheServerOfMailUserWithTheSelectedAlarms()
         Using smtp As New SmtpListener()
-            Start("0", Regs(0),
-                  Sub()
+            Controllers("0", Regs(0))
+            Start(Sub()
                       Main.MailaddressToolStripMenuItem.PerformClick()
-                      With ZALLALIO.My.MyProject.Forms.SubDisp_MailUser
+                      With Forms.SubDisp_MailUser
                           .TxtHost.Text = "127.0.0.1"
                           .TxtFrom.Text = "wcl@example.com"
                           .TxtTo.Text = "ops@example.com"
@@ -243,14 +144,14 @@ Public Class MonitoringTests
                           .BtnOK.PerformClick()
                       End With
                       Main.MailsendingToolStripMenuItem.PerformClick()
-                      With ZALLALIO.My.MyProject.Forms.SubDisp_MailSelect
+                      With Forms.SubDisp_MailSelect
                           .ChkAlarms.SetItemChecked(Hedar.MAILCH1UNDER, True)
                           .BtnOK.PerformClick()
                       End With
                       ' Over and under range raised; only under is selected for mail.
                       SetRegister(0, &H83, &H600)
                       Dim mail As String = Nothing
-                      Until(Function() smtp.Messages.TryTake(mail))
+                      RunUntil(Function() smtp.Messages.TryTake(mail))
                       Assert.Contains("From: wcl@example.com" & vbCrLf, mail)
                       Assert.Contains("To: ops@example.com" & vbCrLf, mail)
                       Assert.Contains("Subject: Alarm" & vbCrLf, mail)
@@ -260,35 +161,35 @@ Public Class MonitoringTests
                   End Sub)
         End Using
         ' The next start reads the mail settings back.
-        Start("0", Regs(0), Sub() Assert.Equal(New Object() {"127.0.0.1", "wcl", "secret", 1S, 0S},
-                                                     New Object() {Hedar.MailUser(0), Hedar.MailUser(5), Hedar.MailPass, Hedar.MailSelect(Hedar.MAILCH1UNDER), Hedar.MailSelect(Hedar.MAILCH1OVER)}))
+        Start(Sub() Assert.Equal(New Object() {"127.0.0.1", "wcl", "secret", 1S, 0S},
+                                 New Object() {Hedar.MailUser(0), Hedar.MailUser(5), Hedar.MailPass, Hedar.MailSelect(Hedar.MAILCH1UNDER), Hedar.MailSelect(Hedar.MAILCH1OVER)}))
     End Sub
 
     <Fact>
     Public Sub UnitNamesAreSavedAndRefillTheUnitCombos()
-        Start("0 1", Regs(0) & Regs(1),
-              Sub()
+        Controllers("0 1", Regs(0) & Regs(1))
+        Start(Sub()
                   Main.CmbCH.SelectedIndex = 1
                   Main.ParametersToolStripMenuItem.PerformClick()
                   Main.ChannelNameCToolStripMenuItem.PerformClick()
-                  With ZALLALIO.My.MyProject.Forms.SubDisp_Chname
+                  With Forms.SubDisp_Chname
                       .DataGridView1.Rows(1).Cells(1).Value = "Oven B"
                       .BtnOK.PerformClick()
                   End With
                   Assert.Equal(New String() {Hedar.Chname(0), "Oven B"}, Main.CmbCH.Items.Cast(Of String)())
-                  Assert.Equal(New Object() {"Oven B", 1, "Oven B"}, New Object() {Main.CmbCH.Text, Hedar.SelCh, ZALLALIO.My.MyProject.Forms.SubDisp_Set.CmbCH.Items(1)})
+                  Assert.Equal(New Object() {"Oven B", 1, "Oven B"}, New Object() {Main.CmbCH.Text, Hedar.SelCh, Forms.SubDisp_Set.CmbCH.Items(1)})
               End Sub)
         ' The next start reads the names back and lists them.
-        Start("0 1", Regs(0) & Regs(1), Sub() Until(Function() Cell(2, 0) = "Oven B"))
+        Start(Sub() RunUntil(Function() Cell(2, 0) = "Oven B"))
     End Sub
 
     <Fact>
     Public Sub UserUnitsAreEditedPerChannelAndShownInTheDetail()
-        Start("0", Regs(0),
-              Sub()
+        Controllers("0", Regs(0))
+        Start(Sub()
                   Main.TabControl1.SelectedIndex = 1
                   Main.Channel11ToolStripMenuItem.PerformClick()
-                  Dim form As SubDisp_Temperature = ZALLALIO.My.MyProject.Forms.SubDisp_Temperature
+                  Dim form As SubDisp_Temperature = Forms.SubDisp_Temperature
                   Assert.Equal("%", form.DataGridView1.Rows(0).Cells(2).Value)
                   ' CH2 chosen while the CH1 units are open: they give way to CH2's.
                   Main.Channel22ToolStripMenuItem.PerformClick()
@@ -296,16 +197,16 @@ Public Class MonitoringTests
                   form.DataGridView1.Rows(0).Cells(2).Value = "kPa"
                   form.BtnOK.PerformClick()
                   ' Input type 30 shows the user unit beside the unit's values.
-                  Until(Function() Main.LblTani2.Text = "kPa")
+                  RunUntil(Function() Main.LblTani2.Text = "kPa")
                   Assert.Equal("%", Main.LblTani.Text)
               End Sub)
-        Start("0", Regs(0), Sub() Assert.Equal(New String() {"%", "kPa"}, {Hedar.ChTemp(0), Hedar.ChTemp2(0)}))
+        Start(Sub() Assert.Equal(New String() {"%", "kPa"}, {Hedar.ChTemp(0), Hedar.ChTemp2(0)}))
     End Sub
 
     <Fact>
     Public Sub VersionShowsTheProgramNameAndVersionUntilOK()
-        Start("0", Regs(0),
-              Sub()
+        Controllers("0", Regs(0))
+        Start(Sub()
                   Dim shown As String = Nothing
                   Using Watch(Function(f As Form)
                                   Dim about As SubDisp_About = TryCast(f, SubDisp_About)
@@ -334,8 +235,8 @@ Public Class MonitoringTests
             New Object() {Hedar.MonCH2STATUS, &H80, Hedar.MAILCH2HB, 11},
             New Object() {Hedar.MonCH2STATUS2, &H8, Hedar.MAILCH2A24, 57}}
         Using smtp As New SmtpListener()
-            Start("0", Regs(0),
-                  Sub()
+            Controllers("0", Regs(0))
+            Start(Sub()
                       Main.Timer1.Enabled = False
                       Hedar.MailUser(0) = "127.0.0.1"
                       Hedar.MailUser(1) = "wcl@example.com"
@@ -372,28 +273,28 @@ Public Class MonitoringTests
     Public Sub OverAndUnderRangeShowDashesAndAFullOrEmptyBar()
         ' Unit 0 status over, unit 1 status 2 under, unit 2 PV 1200 above its 1100, unit 3 PV -20
         ' below its -10.
-        Start("0 1 2 3", Regs(0, &H80, 500, &H83, &H200) & Regs(1, &H80, 500, &H87, &H20) & Regs(2, &H80, 1200) & Regs(3, &H80, -20),
-              Sub()
+        Controllers("0 1 2 3", Regs(0, &H80, 500, &H83, &H200) & Regs(1, &H80, 500, &H87, &H20) & Regs(2, &H80, 1200) & Regs(3, &H80, -20))
+        Start(Sub()
                   Main.RBtnChannel1.PerformClick()
-                  Until(Function() Enumerable.Range(0, 4).All(Function(r) Cell(r, 2) = "-----") AndAlso
+                  RunUntil(Function() Enumerable.Range(0, 4).All(Function(r) Cell(r, 2) = "-----") AndAlso
                                    Main.DataGridView1.Rows(0).Cells(MainDisp.UP).Style.BackColor = Hedar.co1 AndAlso
                                    Main.DataGridView1.Rows(1).Cells(MainDisp.DOWN).Style.BackColor = Hedar.co2)
                   Main.RBtnBargraph.PerformClick()
-                  Until(Function() Main.BGraph(3).Visible)
+                  RunUntil(Function() Main.BGraph(3).Visible)
                   Assert.Equal(New Object() {"----", "----", "----", "----", 149, 0, 149, 0},
                                Enumerable.Range(0, 4).Select(Function(u) CObj(Main.BGraph(u).LCrtVal.Text)).Concat(Enumerable.Range(0, 4).Select(Function(u) CObj(Main.BGraph(u).LBar.Height))))
                   Main.TabControl1.SelectedIndex = 1
-                  Until(Function() Main.LblCH1PV.Text = "----" AndAlso Main.Lbl_UP1.BackColor = Color.Red)
+                  RunUntil(Function() Main.LblCH1PV.Text = "----" AndAlso Main.Lbl_UP1.BackColor = Color.Red)
               End Sub)
     End Sub
 
     <Fact>
     Public Sub UnitNamesMustBeNonEmptyAndUnique()
-        Start("0 1", Regs(0) & Regs(1),
-              Sub()
+        Controllers("0 1", Regs(0) & Regs(1))
+        Start(Sub()
                   Dim refused As Integer = 0
                   Main.ChannelNameCToolStripMenuItem.PerformClick()
-                  Dim form As SubDisp_Chname = ZALLALIO.My.MyProject.Forms.SubDisp_Chname
+                  Dim form As SubDisp_Chname = Forms.SubDisp_Chname
                   Using Watch(Function(f As Form)
                                   If MessageText(f) Is Nothing Then Return False
                                   refused += 1

@@ -5,11 +5,7 @@ Module Program
         If args.Length > 0 AndAlso args(0) = "exit" Then
             ' A first start with the units of SHINKOCOMM_UNITS, then File > Exit answered Yes: End
             ' ends the process with code 0. Coming back here means it did not end.
-            RunSta(Sub()
-                       Using Watch(Function(f) StartupTests.Answer(f, False, Nothing))
-                           RunMain(Sub() ZALLALIO.My.MyProject.Forms.MainDisp.Menu_Exit.PerformClick())
-                       End Using
-                   End Sub)
+            Start(Sub(m) m.Menu_Exit.PerformClick())
             Return 1
         End If
         Return 0

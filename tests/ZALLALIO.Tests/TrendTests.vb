@@ -1,7 +1,7 @@
 ' Trend chart, logging, CSV export of the parameters and printing (issue 5), each run from the
 ' program's start with the Shinkocomm stand-in or in demo mode.
 Public Class TrendTests
-    Implements IDisposable
+    Inherits FirstRun
 
     ' Series of ChartSelect 1..7, as the names of their Hedar arrays and files begin.
     Private Shared ReadOnly Series() As String = {"CH1PV", "CH1SV", "CH1MV", "CH1MV2", "CH2PV", "CH2SV", "CH2MV"}
@@ -9,48 +9,6 @@ Public Class TrendTests
     Private Shared pick As Color
     Private Shared ReadOnly entries As New Queue(Of String)
     Private Shared ReadOnly refused As New List(Of String)
-    Private ReadOnly filesBefore As String()
-
-    Public Sub New()
-        Reset()
-        ' Module Hedar keeps the status bits that an earlier test's units had.
-        For Each a As Array In New Array() {Hedar.MonCH1STATUS, Hedar.MonCH1STATUS2, Hedar.MonCH2STATUS, Hedar.MonCH2STATUS2}
-            Array.Clear(a, 0, a.Length)
-        Next
-        filesBefore = Written()
-    End Sub
-
-    ' Removes what the test wrote (logs, history, CSV, printed pages, the register file) and
-    ' leaves the Monitor tab shown and no parameter window loaded, as a new process starts.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As String In Written().Except(filesBefore)
-            IO.File.SetAttributes(f, FileAttributes.Normal)
-            IO.File.Delete(f)
-        Next
-        Hedar.tabNo1 = 0
-        Hedar.Subdisp_SetFormLoad = False
-        Reset()
-    End Sub
-
-    Private Shared Function Written() As String()
-        Return Directory.GetFiles(AppDir, "*", SearchOption.AllDirectories).Where(Function(f) Not f.EndsWith(".dat")).ToArray()
-    End Function
-
-    ' Runs Sub Main, the start answered as StartupTests does (demo or not, all units); answer sees
-    ' every form first, check runs on the main window once it is up.
-    Private Shared Sub Start(ByVal demo As Boolean, ByVal check As Action(Of MainDisp), Optional ByVal answer As Func(Of Form, Boolean) = Nothing)
-        Using Watch(Function(f As Form) (answer IsNot Nothing AndAlso answer(f)) OrElse StartupTests.Answer(f, demo, Nothing))
-            RunMain(Sub() check(ZALLALIO.My.MyProject.Forms.MainDisp))
-        End Using
-    End Sub
-
-    ' The stand-in's answering units and their starting registers ("unit item value").
-    Private Shared Sub Controllers(ByVal units As String, ByVal ParamArray registers() As String)
-        Dim file As String = IO.Path.Combine(AppDir, "registers.txt")
-        IO.File.WriteAllLines(file, registers)
-        Environment.SetEnvironmentVariable("SHINKOCOMM_UNITS", units)
-        Environment.SetEnvironmentVariable("SHINKOCOMM_REGISTERS", file)
-    End Sub
 
     Private Shared Function Arrays(ByVal n As Integer, ByVal kind As String) As Array
         Return CType(GetType(Hedar).GetField(Series(n - 1) & kind).GetValue(Nothing), Array)
@@ -60,7 +18,7 @@ Public Class TrendTests
     Private Shared Function OpenSeries(ByVal m As MainDisp, ByVal n As Integer) As SubDisp_ChartSelect
         m.TabControl1.SelectedIndex = 2
         CType(m.Controls.Find("Cmd_Color" & n, True)(0), Button).PerformClick()
-        Dim cs As SubDisp_ChartSelect = ZALLALIO.My.MyProject.Forms.SubDisp_ChartSelect
+        Dim cs As SubDisp_ChartSelect = Forms.SubDisp_ChartSelect
         WaitFor(Function() cs.Visible)
         Return cs
     End Function
@@ -76,9 +34,8 @@ Public Class TrendTests
     ' Answers a colour dialog with pick, and OK.
     Private Shared Function PickColour(ByVal f As Form) As Boolean
         If f.GetType().Name <> "DialogForm" Then Return False
-        ZALLALIO.My.MyProject.Forms.SubDisp_ChartSelect.ColorDialog1.Color = pick
-        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-        Return True
+        Forms.SubDisp_ChartSelect.ColorDialog1.Color = pick
+        Return PressOK(f)
     End Function
 
     ' Answers the scale dialog with the queued entries until one is taken (or Nothing cancels);
@@ -103,18 +60,18 @@ Public Class TrendTests
     <Fact>
     Sub SeriesDialogSetsTheUnitsAndColoursOfTheSeriesItIsShownFor()
         pick = Color.FromArgb(10, 20, 30)
-        RunSta(Sub() Start(False, Sub(m)
-                                       Dim cs As SubDisp_ChartSelect = OpenSeries(m, 2)
-                                       Unit(cs, 1).Checked = True
-                                       ' Shown again for CH2 PV while open: it shows that series.
-                                       m.Cmd_Color5.PerformClick()
-                                       Assert.False(Unit(cs, 1).Checked)
-                                       Assert.Equal(Color.FromArgb(255, 20, 147).ToArgb(), Swatch(cs, 1).BackColor.ToArgb())
-                                       Assert.False(Unit(cs, 2).Enabled)
-                                       Unit(cs, 0).Checked = True
-                                       Swatch(cs, 0).PerformClick()
-                                       cs.BtnOK.PerformClick()
-                                   End Sub, AddressOf PickColour))
+        Start(Sub(m)
+                  Dim cs As SubDisp_ChartSelect = OpenSeries(m, 2)
+                  Unit(cs, 1).Checked = True
+                  ' Shown again for CH2 PV while open: it shows that series.
+                  m.Cmd_Color5.PerformClick()
+                  Assert.False(Unit(cs, 1).Checked)
+                  Assert.Equal(Color.FromArgb(255, 20, 147).ToArgb(), Swatch(cs, 1).BackColor.ToArgb())
+                  Assert.False(Unit(cs, 2).Enabled)
+                  Unit(cs, 0).Checked = True
+                  Swatch(cs, 0).PerformClick()
+                  cs.BtnOK.PerformClick()
+              End Sub, answer:=AddressOf PickColour)
         Assert.Equal({1S, 0S}, {Hedar.CH2PVCheck(0), Hedar.CH1SVCheck(1)})
         Assert.Equal(RGB(10, 20, 30), Hedar.CH2PVColor(0))
         Assert.Equal(pick.ToArgb(), Hedar.CH2PVco(0).ToArgb())
@@ -129,55 +86,50 @@ Public Class TrendTests
     Sub ChartFilesAreReadBackAtTheStartAndNotWrittenInDemoMode()
         ' CH1 MV2 counts only on units with the second output (00C2 = 1).
         Controllers("0 1", "0 00C2 0001", "1 00C2 0001")
-        RunSta(Sub() Start(False, Sub(m)
-                                       For n As Integer = 1 To 7
-                                           Dim cs As SubDisp_ChartSelect = OpenSeries(m, n)
-                                           pick = Color.FromArgb(n, 2 * n, 3 * n)
-                                           Unit(cs, n Mod 2).Checked = True
-                                           Swatch(cs, n Mod 2).PerformClick()
-                                           cs.BtnOK.PerformClick()
-                                       Next
-                                   End Sub, AddressOf PickColour))
+        Start(Sub(m)
+                  For n As Integer = 1 To 7
+                      Dim cs As SubDisp_ChartSelect = OpenSeries(m, n)
+                      pick = Color.FromArgb(n, 2 * n, 3 * n)
+                      Unit(cs, n Mod 2).Checked = True
+                      Swatch(cs, n Mod 2).PerformClick()
+                      cs.BtnOK.PerformClick()
+                  Next
+              End Sub, answer:=AddressOf PickColour)
         For n As Integer = 1 To 7
             Array.Clear(Arrays(n, "Check"), 0, 95)
             Array.Clear(Arrays(n, "Color"), 0, 95)
         Next
-        ' A new start that sets the units up anew and keeps the files.
-        StartupTests.Fresh("0 1", keepSaved:=True)
-        RunSta(Sub() Start(False, Sub(m)
-                                  End Sub, Function(f)
-                                               If Not TypeOf f Is StartSelect Then Return False
-                                               CType(f, StartSelect).BtnNew.PerformClick()
-                                               Return True
-                                           End Function))
+        ' A new start that keeps the files (and, with no unit list saved, sets the units up anew).
+        Start(Sub()
+              End Sub)
         For n As Integer = 1 To 7
             Assert.Equal({If(n Mod 2 = 0, 1S, 0S), If(n Mod 2 = 1, 1S, 0S)}, Arrays(n, "Check").Cast(Of Short).Take(2))
             Assert.Equal(RGB(n, 2 * n, 3 * n), Arrays(n, "Color")(n Mod 2))
             Assert.Equal(Color.FromArgb(n, 2 * n, 3 * n).ToArgb(), CType(Arrays(n, "co")(n Mod 2), Color).ToArgb())
         Next
         Reset()
-        RunSta(Sub() Start(True, Sub(m)
-                                      Dim cs As SubDisp_ChartSelect = OpenSeries(m, 1)
-                                      Unit(cs, 3).Checked = True
-                                      cs.BtnOK.PerformClick()
-                                  End Sub))
+        Start(Sub(m)
+                  Dim cs As SubDisp_ChartSelect = OpenSeries(m, 1)
+                  Unit(cs, 3).Checked = True
+                  cs.BtnOK.PerformClick()
+              End Sub, demo:=True)
         Assert.Equal(1S, Hedar.CH1PVCheck(3))
         Assert.False(IO.File.Exists(IO.Path.Combine(AppDir, Hedar.ChartCH1PVFile)))
     End Sub
 
     <Fact>
     Sub ScaleButtonsTakeTheNewValueRedrawTheScalesAndSaveThem()
-        RunSta(Sub() Start(False, Sub(m)
-                                       m.TabControl1.SelectedIndex = 2
-                                       entries.Enqueue("300")
-                                       m.Cmd_SH.PerformClick()
-                                       entries.Enqueue("2")
-                                       m.Cmd_Time.PerformClick()
-                                       m.Opt_03.PerformClick()
-                                       Assert.Equal({"300", "300", "150", "0"}, {m.Lbl_High1.Text, m.LblYS3.Text, m.LblYS2.Text, m.LblYS1.Text})
-                                       ' Long mode: 600 steps of 2 s a column of 27000/10.
-                                       Assert.Equal({"2", "0", "90", "900"}, {m.Lbl_T2.Text, m.LblXS1.Text, m.LblXS2.Text, m.LblXS11.Text})
-                                   End Sub, AddressOf EnterScale))
+        Start(Sub(m)
+                  m.TabControl1.SelectedIndex = 2
+                  entries.Enqueue("300")
+                  m.Cmd_SH.PerformClick()
+                  entries.Enqueue("2")
+                  m.Cmd_Time.PerformClick()
+                  m.Opt_03.PerformClick()
+                  Assert.Equal({"300", "300", "150", "0"}, {m.Lbl_High1.Text, m.LblYS3.Text, m.LblYS2.Text, m.LblYS1.Text})
+                  ' Long mode: 600 steps of 2 s a column of 27000/10.
+                  Assert.Equal({"2", "0", "90", "900"}, {m.Lbl_T2.Text, m.LblXS1.Text, m.LblXS2.Text, m.LblXS11.Text})
+              End Sub, answer:=AddressOf EnterScale)
         Dim saved() As String = IO.File.ReadAllText(IO.Path.Combine(AppDir, Hedar.DataFile1)).Split(","c).Select(Function(s) s.Trim()).ToArray()
         Assert.Equal({"2", "2", "300", "0", "4", "0", "0"}, saved.Take(7))
     End Sub
@@ -185,39 +137,25 @@ Public Class TrendTests
     <Fact>
     Sub ScaleDialogTakesOnlyWholeNumbersInItsRangeAndCancelKeepsTheValue()
         refused.Clear()
-        RunSta(Sub() Start(False, Sub(m)
-                                       m.TabControl1.SelectedIndex = 2
-                                       For Each entry As String In {"0", "10000", "abc", "5.5", "9999", "-2000", "9999", "-1999", "0", "61", "60", "1", "11", "10", Nothing}
-                                           entries.Enqueue(entry)
-                                       Next
-                                       For Each b As Button In {m.Cmd_SH, m.Cmd_SL, m.Cmd_Time, m.Cmd_Division, m.Cmd_SH}
-                                           b.PerformClick()
-                                       Next
-                                       Assert.Equal({"9999", "-1999", "60", "10"}, {m.Lbl_High1.Text, m.Lbl_Low1.Text, m.Lbl_T2.Text, m.Lbl_Division1.Text})
-                                       Assert.Equal({9999S, -1999S, 60S, 10S}, {Hedar.Chart_YSH, Hedar.Chart_YSL, Hedar.Chart_Xtime, Hedar.Chart_Y})
-                                   End Sub, AddressOf EnterScale))
+        Start(Sub(m)
+                  m.TabControl1.SelectedIndex = 2
+                  For Each entry As String In {"0", "10000", "abc", "5.5", "9999", "-2000", "9999", "-1999", "0", "61", "60", "1", "11", "10", Nothing}
+                      entries.Enqueue(entry)
+                  Next
+                  For Each b As Button In {m.Cmd_SH, m.Cmd_SL, m.Cmd_Time, m.Cmd_Division, m.Cmd_SH}
+                      b.PerformClick()
+                  Next
+                  Assert.Equal({"9999", "-1999", "60", "10"}, {m.Lbl_High1.Text, m.Lbl_Low1.Text, m.Lbl_T2.Text, m.Lbl_Division1.Text})
+                  Assert.Equal({9999S, -1999S, 60S, 10S}, {Hedar.Chart_YSH, Hedar.Chart_YSL, Hedar.Chart_Xtime, Hedar.Chart_Y})
+              End Sub, answer:=AddressOf EnterScale)
         Assert.Equal({"0", "10000", "abc", "5.5", "-2000", "9999", "0", "61", "1", "11"}, refused)
     End Sub
-
-    Private Shared Function Res(ByVal name As String) As String
-        Return ZALLALIO.My.Resources.Resources.ResourceManager.GetString(name)
-    End Function
 
     ' The rows of the logging file now, or none before it exists.
     Private Shared Function Rows(ByVal file As String) As String()
         If file = "" OrElse Not IO.File.Exists(file) Then Return New String() {}
         Return IO.File.ReadAllLines(file)
     End Function
-
-    ' Waits for cond while doing what Sub Main's loop does, which stands still while a check
-    ' runs inside it.
-    Private Shared Sub RunUntil(ByVal m As MainDisp, ByVal cond As Func(Of Boolean))
-        WaitFor(Function()
-                    m.MainDisplay()
-                    m.MailHistory()
-                    Return cond()
-                End Function)
-    End Sub
 
     ' The Trace tab with a step every second (set through the Interval button) and the series of
     ' the units given selected, e.g. "CH1PV 0".
@@ -234,20 +172,20 @@ Public Class TrendTests
     Sub TraceDrawsTheSelectedSeriesFromThePolledValues()
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0080 012C")
-        RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m, "CH1PV 0", "CH1PV 1", "CH1SV 0")
-                                       m.CmdTrace.PerformClick()
-                                       Assert.Equal({Res("msg495"), Res("Tracemsg001")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
-                                       Assert.False(m.GroupChart.Enabled)
-                                       RunUntil(m, Function() Hedar.Dotcount >= 5)
-                                       ' Scale 0..400 on 250 px: a value v is drawn (400 - v) / 1.6 from the top.
-                                       Assert.Equal({125.0F, 62.5F, 156.25F}, {Hedar.CH1PVY2(0, 4), Hedar.CH1PVY2(1, 4), Hedar.CH1SVY2(0, 4)})
-                                       Assert.Equal({False, False, False}, {Hedar.Dotcount_flg1(0, 4), Hedar.Dotcount_flg1(1, 4), Hedar.Dotcount_flg2(0, 4)})
-                                       m.CmdTrace.PerformClick()
-                                       Assert.Equal({Res("msg494"), Res("Tracemsg004")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
-                                       Assert.False(m.TimerChart.Enabled)
-                                       Assert.True(m.GroupChart.Enabled)
-                                   End Sub, AddressOf EnterScale))
+        Start(Sub(m)
+                  EverySecond(m, "CH1PV 0", "CH1PV 1", "CH1SV 0")
+                  m.CmdTrace.PerformClick()
+                  Assert.Equal({Res("msg495"), Res("Tracemsg001")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
+                  Assert.False(m.GroupChart.Enabled)
+                  RunUntil(Function() Hedar.Dotcount >= 5)
+                  ' Scale 0..400 on 250 px: a value v is drawn (400 - v) / 1.6 from the top.
+                  Assert.Equal({125.0F, 62.5F, 156.25F}, {Hedar.CH1PVY2(0, 4), Hedar.CH1PVY2(1, 4), Hedar.CH1SVY2(0, 4)})
+                  Assert.Equal({False, False, False}, {Hedar.Dotcount_flg1(0, 4), Hedar.Dotcount_flg1(1, 4), Hedar.Dotcount_flg2(0, 4)})
+                  m.CmdTrace.PerformClick()
+                  Assert.Equal({Res("msg494"), Res("Tracemsg004")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
+                  Assert.False(m.TimerChart.Enabled)
+                  Assert.True(m.GroupChart.Enabled)
+              End Sub, answer:=AddressOf EnterScale)
     End Sub
 
     <Fact>
@@ -255,16 +193,16 @@ Public Class TrendTests
         ' Unit 0: CH1 PV 200 and SV 150; unit 1: CH1 MV 5.0 %.
         Controllers("0 1", "0 0080 00C8", "0 0082 0096", "1 0081 0032")
         Dim file As String = ""
-        RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m, "CH1PV 0", "CH1SV 0", "CH1MV 1")
-                                       m.CmdLogging.PerformClick()
-                                       Assert.Equal({Res("msg497"), Res("Tracemsg002")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
-                                       RunUntil(m, Function() Rows(m.LblLogging.Text).Length >= 4 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""200"",""150"",""5.0"""))
-                                       file = m.LblLogging.Text
-                                       m.CmdLogging.PerformClick()
-                                       Assert.Equal({Res("msg496"), Res("Tracemsg005")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
-                                       Assert.False(m.TimerChart.Enabled)
-                                   End Sub, AddressOf EnterScale))
+        Start(Sub(m)
+                  EverySecond(m, "CH1PV 0", "CH1SV 0", "CH1MV 1")
+                  m.CmdLogging.PerformClick()
+                  Assert.Equal({Res("msg497"), Res("Tracemsg002")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
+                  RunUntil(Function() Rows(m.LblLogging.Text).Length >= 4 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""200"",""150"",""5.0"""))
+                  file = m.LblLogging.Text
+                  m.CmdLogging.PerformClick()
+                  Assert.Equal({Res("msg496"), Res("Tracemsg005")}, {m.CmdLogging.Text, m.LblLogMsg.Text})
+                  Assert.False(m.TimerChart.Enabled)
+              End Sub, answer:=AddressOf EnterScale)
         Dim lines() As String = Rows(file)
         Assert.Equal(IO.Path.Combine(AppDir, "Logging"), IO.Path.GetDirectoryName(file.Replace("\", "/")))
         Assert.Equal("""" & Res("Tracemsg006") & """", lines(0))
@@ -279,16 +217,16 @@ Public Class TrendTests
         ' unit 1: CH1 PV 300.
         Controllers("0 1", "0 0080 00C8", "0 0083 0200", "0 0093 0400", "1 0080 012C")
         Dim file As String = ""
-        RunSta(Sub() Start(False, Sub(m)
-                                       EverySecond(m, "CH1PV 0", "CH2PV 0", "CH1PV 1")
-                                       m.CmdLogging.PerformClick()
-                                       RunUntil(m, Function() Rows(m.LblLogging.Text).Length > 2 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""'-----U"",""'-----D"",""300"""))
-                                       file = m.LblLogging.Text
-                                       ' The line goes dead: no unit answers any more.
-                                       Hedar.STDCom.PortClose()
-                                       RunUntil(m, Function() Rows(file).Last().EndsWith(","""","""","""""))
-                                       m.CmdLogging.PerformClick()
-                                   End Sub, AddressOf EnterScale))
+        Start(Sub(m)
+                  EverySecond(m, "CH1PV 0", "CH2PV 0", "CH1PV 1")
+                  m.CmdLogging.PerformClick()
+                  RunUntil(Function() Rows(m.LblLogging.Text).Length > 2 AndAlso Rows(m.LblLogging.Text).Last().EndsWith(",""'-----U"",""'-----D"",""300"""))
+                  file = m.LblLogging.Text
+                  ' The line goes dead: no unit answers any more.
+                  Hedar.STDCom.PortClose()
+                  RunUntil(Function() Rows(file).Last().EndsWith(","""","""","""""))
+                  m.CmdLogging.PerformClick()
+              End Sub, answer:=AddressOf EnterScale)
     End Sub
 
     <Fact>
@@ -298,19 +236,14 @@ Public Class TrendTests
         Dim target As String = IO.Path.Combine(AppDir, "Setpara", "parameters.csv")
         Dim saved As Boolean
         IO.File.Delete(target)
-        RunSta(Sub() Start(False, Sub(m) m.SaveAsACsvFormatToolStripMenuItem.PerformClick(),
-                           Function(f)
-                               If MessageText(f) = Res("msg033") Then
-                                   saved = True
-                                   f.DialogResult = DialogResult.OK
-                               ElseIf f.GetType().Name = "DialogForm" Then
-                                   f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = target
-                                   f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                               Else
-                                   Return False
-                               End If
-                               Return True
-                           End Function))
+        Dim typed As Func(Of Form, Boolean) = FileName(target)
+        Start(Sub(m) m.SaveAsACsvFormatToolStripMenuItem.PerformClick(),
+              answer:=Function(f)
+                          If MessageText(f) <> Res("msg033") Then Return typed(f)
+                          saved = True
+                          f.DialogResult = DialogResult.OK
+                          Return True
+                      End Function)
         Dim lines() As String = IO.File.ReadAllLines(target)
         Assert.True(saved)
         Assert.Equal("""" & Res("csvmsg001") & """", lines(0))
@@ -325,8 +258,8 @@ Public Class TrendTests
         pf.PrinterSettings.PrintFileName = file
     End Sub
 
-    ' Answers a print dialog with OK.
-    Private Shared Function PrintOK(ByVal f As Form) As Boolean
+    ' Answers a print (or colour) dialog with OK.
+    Private Shared Function PressOK(ByVal f As Form) As Boolean
         If f.GetType().Name <> "DialogForm" Then Return False
         f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
         Return True
@@ -335,19 +268,19 @@ Public Class TrendTests
     <Fact>
     Sub PrintCommandsPrintTheMainWindowTheAlarmHistoryAndTheParameters()
         Dim files() As String = {"main.ps", "history.ps", "parameters.ps"}.Select(Function(n) IO.Path.Combine(AppDir, n)).ToArray()
-        RunSta(Sub() Start(False, Sub(m)
-                                       PrintTo(m.PrintForm1, files(0))
-                                       m.Menu_Print.PerformClick()
-                                       m.AlarmHistoryToolStripMenuItem.PerformClick()
-                                       Dim h As SubDisp_History = ZALLALIO.My.MyProject.Forms.SubDisp_History
-                                       PrintTo(h.PrintForm1, files(1))
-                                       h.PrintPToolStripMenuItem.PerformClick()
-                                       m.ParametersToolStripMenuItem.PerformClick()
-                                       Dim s As SubDisp_Set = ZALLALIO.My.MyProject.Forms.SubDisp_Set
-                                       WaitFor(Function() s.Visible)
-                                       PrintTo(s.PrintForm1, files(2))
-                                       s.PrintPToolStripMenuItem.PerformClick()
-                                   End Sub, AddressOf PrintOK))
+        Start(Sub(m)
+                  PrintTo(m.PrintForm1, files(0))
+                  m.Menu_Print.PerformClick()
+                  m.AlarmHistoryToolStripMenuItem.PerformClick()
+                  Dim h As SubDisp_History = Forms.SubDisp_History
+                  PrintTo(h.PrintForm1, files(1))
+                  h.PrintPToolStripMenuItem.PerformClick()
+                  m.ParametersToolStripMenuItem.PerformClick()
+                  Dim s As SubDisp_Set = Forms.SubDisp_Set
+                  WaitFor(Function() s.Visible)
+                  PrintTo(s.PrintForm1, files(2))
+                  s.PrintPToolStripMenuItem.PerformClick()
+              End Sub, answer:=AddressOf PressOK)
         ' One landscape page with the window's picture on it.
         For Each file As String In files
             Dim ps As String = IO.File.ReadAllText(file)
