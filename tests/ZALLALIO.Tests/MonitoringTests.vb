@@ -324,7 +324,16 @@ Public Class MonitoringTests
         Public ReadOnly Messages As New Concurrent.BlockingCollection(Of String)
 
         Public Sub New()
-            listener.Start()
+            ' The program mails to port 25 only; another test run on this machine may hold it a while.
+            Dim limit As Date = Date.Now.AddMinutes(1)
+            Do
+                Try
+                    listener.Start()
+                    Exit Do
+                Catch ex As Net.Sockets.SocketException When Date.Now < limit
+                    Thread.Sleep(500)
+                End Try
+            Loop
             Dim t As New Thread(AddressOf Serve) With {.IsBackground = True}
             t.Start()
         End Sub

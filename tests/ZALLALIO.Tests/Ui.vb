@@ -25,6 +25,7 @@ Module Ui
         End Get
     End Property
 
+    ' The program's resource string of this name.
     Function Res(ByVal name As String) As String
         Return ZALLALIO.My.Resources.Resources.ResourceManager.GetString(name)
     End Function
@@ -181,7 +182,7 @@ Module Ui
     ' Starts the program as a new process would, from Sub Main on a new UI thread, with the start
     ' answered by AnswerStart (answer, when given, sees each form first), and calls check with the
     ' main window once it polls. Gives the names of the forms and the texts of the message boxes
-    ' that showed.
+    ' that its watch was offered.
     Function Start(ByVal check As Action(Of MainDisp), Optional ByVal demo As Boolean = False, Optional ByVal pick() As Integer = Nothing, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As HashSet(Of String)
         Dim seen As New HashSet(Of String)
         NewProcess()
