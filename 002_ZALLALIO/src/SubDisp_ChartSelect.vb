@@ -113,7 +113,7 @@ Public Class SubDisp_ChartSelect
         Dim col() As Integer = Nothing
         Dim co() As Color = Nothing
         Dim fileName As String = ""
-        Dim fnum As Integer
+        Dim pairs(189) As Object
         Dim i As Integer
 
         SeriesArrays(chk, col, co, fileName)
@@ -125,21 +125,11 @@ Public Class SubDisp_ChartSelect
             End If
             col(i) = RGB(BtnColors(i).BackColor.R, BtnColors(i).BackColor.G, BtnColors(i).BackColor.B)
             co(i) = ColorTranslator.FromWin32(col(i))
+            pairs(2 * i) = chk(i)
+            pairs(2 * i + 1) = col(i)
         Next i
-
-        ' Not saved in demo mode. The file stays read-only between saves.
-        If Demoflg = False Then
-            If IO.File.Exists(fileName) Then
-                IO.File.SetAttributes(fileName, IO.FileAttributes.Normal)
-            End If
-            fnum = FreeFile()
-            FileOpen(fnum, fileName, OpenMode.Output)
-            For i = 0 To 94
-                WriteLine(fnum, chk(i), col(i))
-            Next i
-            FileClose(fnum)
-            IO.File.SetAttributes(fileName, IO.FileAttributes.ReadOnly)
-        End If
+        ' Not saved in demo mode.
+        SaveData(fileName, pairs, 190)
         Me.Close()
     End Sub
 

@@ -76,9 +76,9 @@ Public Class TrendTests
         Assert.Equal(RGB(10, 20, 30), Hedar.CH2PVColor(0))
         Assert.Equal(pick.ToArgb(), Hedar.CH2PVco(0).ToArgb())
         Dim file As String = IO.Path.Combine(AppDir, Hedar.ChartCH2PVFile)
-        Dim lines() As String = IO.File.ReadAllLines(file)
-        Assert.Equal(95, lines.Length)
-        Assert.Equal({"1,1971210", "0,9639167"}, lines.Take(2))
+        Dim fields() As String = IO.File.ReadAllText(file).Trim().TrimEnd(","c).Split(","c)
+        Assert.Equal(190, fields.Length)
+        Assert.Equal({"1", "1971210", "0", "9639167"}, fields.Take(4))
         Assert.True(IO.File.GetAttributes(file).HasFlag(FileAttributes.ReadOnly))
     End Sub
 
