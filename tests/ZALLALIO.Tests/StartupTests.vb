@@ -26,12 +26,21 @@ Public Class StartupTests
     <Fact>
     Public Sub FirstStartWithoutPickingListsThePresentUnits()
         Controllers("0 3 7")
+        ' The splash and the scan's window are up too briefly for the watch's timer: they note when shown.
+        Dim shown As New List(Of String)
         Dim seen = Start(Sub()
                              Assert.Equal(Names(0, 3, 7), Listed())
                              Assert.Equal(Enumerable.Range(0, 95).Select(Function(i) If(i = 0 Or i = 3 Or i = 7, 1S, 0S)), Hedar.Devicechk.Take(95))
                              Assert.Equal("COM1", GetSetting(Hedar.REGNAME1, Hedar.REGNAME2, "Port"))
-                         End Sub)
-        Assert.Subset(seen, New HashSet(Of String) From {"SubDisp_Com", ZALLALIO.My.Resources.Resources.msg017, "Opning", "ReadDisp", "MainDisp"})
+                         End Sub, answer:=Function(f As Form)
+                                              If TypeOf f Is SubDisp_Com Then
+                                                  AddHandler Forms.Opning.VisibleChanged, Sub(s, e) If CType(s, Form).Visible Then shown.Add("Opning")
+                                                  AddHandler Forms.ReadDisp.VisibleChanged, Sub(s, e) If CType(s, Form).Visible Then shown.Add("ReadDisp")
+                                              End If
+                                              Return False
+                                          End Function)
+        Assert.Subset(seen, New HashSet(Of String) From {"SubDisp_Com", ZALLALIO.My.Resources.Resources.msg017, "MainDisp"})
+        Assert.Equal({"Opning", "ReadDisp"}, shown)
     End Sub
 
     <Fact>
