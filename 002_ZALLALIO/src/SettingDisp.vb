@@ -40,11 +40,11 @@ Public Class SettingDisp
 
     ''' <summary>
     ''' An entry inside the range becomes the raw value of SetNo. Any other entry is refused with
-    ''' msg077. SettingDisp1 stores its entry elsewhere.
+    ''' the range. SettingDisp1 stores its entry elsewhere.
     ''' </summary>
     Protected Overridable Function Accept() As Boolean
         If SetItemValue(Entry()) Then Return True
-        ChangeData.Text = My.Resources.msg077
+        ChangeData.Text = "Out of range: " & Label4.Text
         Return False
     End Function
 

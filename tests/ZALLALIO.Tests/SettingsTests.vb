@@ -170,7 +170,8 @@ Public Class SettingsTests
                   Assert.Equal({"55.5", "7.5", "253", "-125", ZALLALIO.My.Resources.Resources.msg227, ZALLALIO.My.Resources.Resources.msg227},
                                {s.Lbls(42).Text, s.Lbls(107).Text, s.Lbls(1).Text, s.Lbls(66).Text, s.Lbls(40).Text, s.Lbls(105).Text})
               End Sub, demo:=demo)
-        Assert.Equal(Enumerable.Repeat(ZALLALIO.My.Resources.Resources.msg077, 5), Refusals)
+        Assert.Equal(5, Refusals.Count)
+        Assert.All(Refusals, Sub(r) Assert.StartsWith("Out of range: ", r))
     End Sub
 
     <Theory, InlineData(False), InlineData(True)>
@@ -271,13 +272,13 @@ Public Class SettingsTests
 
     <Fact>
     Sub ValueDialogsScaleByTheirChannelsDecimalsAndKeepToTheRange()
-        Dim no As String = ZALLALIO.My.Resources.Resources.msg077
+        Dim no As String = "Out of range: "
         RunSta(Sub()
                    Hedar.SelCh3 = 0
                    Item(66, 5000, -100, 0, 2)
                    Forms.SettingDisp2.Label2.Text = "now"
                    Forms.SettingDisp2.Label4.Text = "-1.00 to 50.00"
-                   Assert.Equal({"now|-1.00 to 50.00", no, no, "closed"}, Entries(Forms.SettingDisp2, "50.01", "x", "12.345"))
+                   Assert.Equal({"now|-1.00 to 50.00", no & "-1.00 to 50.00", no & "-1.00 to 50.00", "closed"}, Entries(Forms.SettingDisp2, "50.01", "x", "12.345"))
                    Assert.Equal({CShort(1235), CShort(5), CShort(0)}, {Hedar.setdata(0, 66), Hedar.CommState, Hedar.SetDevNo})
 
                    Hedar.Demoflg = True
