@@ -14,7 +14,7 @@ Public Class SubDisp_Pass
             SubDisp_Set.BringToFront()
             Me.Close()
         Else
-            MsgBox("The password is not correct.", MsgBoxStyle.Exclamation, My.Resources.msg007)
+            MsgBox(My.Resources.msg148, MsgBoxStyle.Exclamation, My.Resources.msg007)
             TextBox1.Text = ""
         End If
     End Sub

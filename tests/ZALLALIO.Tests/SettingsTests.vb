@@ -116,7 +116,7 @@ Public Class SettingsTests
                       p.TextBox1.Text = "abd"
                       p.Button1.PerformClick()
                   End Using
-                  Assert.Equal(1, shown.Count)
+                  Assert.Equal({ZALLALIO.My.Resources.Resources.msg148}, shown)
                   Assert.False(Hedar.Subdisp_SetFormLoad)
                   p.TextBox1.Text = "abc"
                   p.Button1.PerformClick()
