@@ -32,20 +32,23 @@ Public Class SettingDisp
     End Function
 
     ''' <summary>
-    ''' OK closes the dialog once Accept has taken the entry; a refused entry keeps it open.
+    ''' OK closes the dialog once Accept has taken the entry; a refused entry keeps it open and
+    ''' the range is shown.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
-        If Accept() Then Me.Close()
+        If Accept() Then
+            Me.Close()
+        Else
+            ChangeData.Text = "Out of range: " & Label4.Text
+        End If
     End Sub
 
     ''' <summary>
-    ''' An entry inside the range becomes the raw value of SetNo. Any other entry is refused with
-    ''' the range. SettingDisp1 stores its entry elsewhere.
+    ''' An entry inside the range becomes the raw value of SetNo; any other is refused.
+    ''' SettingDisp1 stores its entry elsewhere.
     ''' </summary>
     Protected Overridable Function Accept() As Boolean
-        If SetItemValue(Entry()) Then Return True
-        ChangeData.Text = "Out of range: " & Label4.Text
-        Return False
+        Return SetItemValue(Entry())
     End Function
 
     ''' <summary>

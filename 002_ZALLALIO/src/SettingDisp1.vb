@@ -11,14 +11,13 @@ Public Class SettingDisp1
 
     ''' <summary>
     ''' Only a whole number within Low_lim..High_lim is taken, into the label setflgSH names;
-    ''' anything else keeps the dialog open with a notice, and the label stays as it is.
+    ''' anything else is refused, and the label stays as it is.
     ''' </summary>
     Protected Overrides Function Accept() As Boolean
         Dim value As Integer
 
         If Not Integer.TryParse(DispSetdata.Text.Trim, value) OrElse value < Low_lim OrElse value > High_lim Then
             Beep()
-            ChangeData.Text = "Out of range: " & Label4.Text
             DispSetdata.SelectAll()
             DispSetdata.Select()
             Return False
