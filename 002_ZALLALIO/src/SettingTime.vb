@@ -5,10 +5,12 @@
 Public Class SettingTime
 
     ''' <summary>
-    ''' init_setdata writes the present value into SettingDisp, so this dialog shows it itself.
+    ''' init_setdata writes the present value and the range into SettingDisp, so this dialog
+    ''' shows them itself, in minutes:seconds.
     ''' </summary>
     Private Sub SettingTime_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Label2.Text = MakeTextdata(SelCh3, 62)
+        Label4.Text = Format(Low_lim \ 60, "00") & ":" & Format(Low_lim Mod 60, "00") & " to " & Format(High_lim \ 60, "00") & ":" & Format(High_lim Mod 60, "00")
     End Sub
 
     ''' <summary>

@@ -288,7 +288,7 @@ Public Class SettingsTests
 
                    Item(62, 5999, 0, 1, 0)
                    Hedar.setdata(0, 62) = 125
-                   Assert.Equal({"02:05|", no, no, "closed"}, Entries(Forms.SettingTime, "1:60", "100:0", "99:59"))
+                   Assert.Equal({"02:05|00:00 to 99:59", no & "00:00 to 99:59", no & "00:00 to 99:59", "closed"}, Entries(Forms.SettingTime, "1:60", "100:0", "99:59"))
                    Assert.Equal(CShort(5999), Hedar.setdata(0, 62))
                End Sub)
     End Sub
