@@ -21,9 +21,9 @@ Partial Class Opning
         'LblName
         '
         Me.LblName.Font = New System.Drawing.Font("Microsoft Sans Serif", 16.0!, System.Drawing.FontStyle.Bold)
-        Me.LblName.Location = New System.Drawing.Point(10, 30)
+        Me.LblName.Location = New System.Drawing.Point(10, 20)
         Me.LblName.Name = "LblName"
-        Me.LblName.Size = New System.Drawing.Size(340, 40)
+        Me.LblName.Size = New System.Drawing.Size(340, 60)
         Me.LblName.TabIndex = 0
         Me.LblName.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
