@@ -735,11 +735,11 @@ Public Class SubDisp_AllLoadSave
                     FileOpen(Fno, .FileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
                     'ファイルに書き込む
                     For i = 0 To 94
-                        ' Each record holds the app version with dots dropped, the model number 1526,
-                        ' two firmware numbers, three zero placeholders and 165 entries. That is 172
+                        ' Each record holds the app version with dots dropped, RD_PRS_number, two
+                        ' firmware numbers, three zero placeholders and 165 entries. That is 172
                         ' lines per unit, 95 × 172 = 16340 in all.
                         WriteLine(Fno, Val(Replace(My.Application.Info.Version.ToString, ".", "")))
-                        WriteLine(Fno, 1526)
+                        WriteLine(Fno, RD_PRS_number)
                         WriteLine(Fno, RD_VER_number(i))
                         WriteLine(Fno, RD_RVER_number(i))
 

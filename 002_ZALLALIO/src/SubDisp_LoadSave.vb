@@ -758,12 +758,12 @@ Public Class SubDisp_LoadSave
                         End Select
                     End If
 
-                    ' Seven header fields are written: application version, model number (1526, the
-                    ' only model listed), device version, device revision and three zeros.
-                    ' BtnLoad_Click reads them back in this order.
+                    ' Seven header fields are written: application version, RD_PRS_number, device
+                    ' version, device revision and three zeros. BtnLoad_Click reads them back in
+                    ' this order.
                     FileOpen(y, .FileName, OpenMode.Output)
                     WriteLine(y, Val(Replace(My.Application.Info.Version.ToString, ".", "")))
-                    WriteLine(y, 1526)
+                    WriteLine(y, RD_PRS_number)
                     WriteLine(y, RD_VER_number(DevCh))
                     WriteLine(y, RD_RVER_number(DevCh))
                     WriteLine(y, 0)

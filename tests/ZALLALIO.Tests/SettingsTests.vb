@@ -23,7 +23,8 @@ Public Class SettingsTests
     End Function
 
     ' Saves with save, runs between, loads with load (the file dialogs answered with path, the
-    ' questions with Yes) and checks the messages: saved, load?, loaded.
+    ' questions with Yes) and checks the messages: saved, load?, loaded. The file holds the model
+    ' last read (RD_PRS_number), so the load may also ask whether the model matches (msg702).
     Private Shared Sub SaveAndLoad(ByVal path As String, ByVal save As Button, ByVal between As Action, ByVal load As Button)
         Dim shown As New List(Of String)
         Using Answer(shown, path)
@@ -31,7 +32,7 @@ Public Class SettingsTests
             between()
             load.PerformClick()
         End Using
-        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown)
+        Assert.Equal({ZALLALIO.My.Resources.Resources.msg033, ZALLALIO.My.Resources.Resources.msg030, ZALLALIO.My.Resources.Resources.msg031}, shown.Where(Function(m) Not m.EndsWith(ZALLALIO.My.Resources.Resources.msg702)))
     End Sub
 
     ' A path in the temporary folder where no file is.
@@ -188,7 +189,7 @@ Public Class SettingsTests
               End Sub, demo:=demo)
         Dim lines() As String = File.ReadAllLines(path)
         Assert.Equal(172, lines.Length)
-        Assert.Equal({"2801", "1526", CStr(Hedar.RD_VER_number(0)), "0", "0", "0", "0", "100"}, lines.Take(8))
+        Assert.Equal({"2801", CStr(Hedar.RD_PRS_number), CStr(Hedar.RD_VER_number(0)), "0", "0", "0", "0", "100"}, lines.Take(8))
         File.Delete(path)
     End Sub
 
