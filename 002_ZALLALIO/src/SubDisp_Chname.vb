@@ -1,8 +1,7 @@
 ''' <summary>
-''' Unit names (menu Channel name): one row per unit 0 to 94. Units are picked by name
-''' (MainDisp.CmbCH, SubDisp_Set.CmbCH), so OK takes the names only when each is non-empty and
-''' unique; it then writes WCLName.dat (95 values, read at the start) and refills both unit
-''' combos with the new names, keeping their selection.
+''' Unit names (menu Channel name): one row per unit 0 to 94. OK takes the names as typed,
+''' writes WCLName.dat (95 values, read at the start) and refills both unit combos
+''' (MainDisp.CmbCH, SubDisp_Set.CmbCH) with the new names, keeping their selection.
 ''' </summary>
 Public Class SubDisp_Chname
 
@@ -15,19 +14,13 @@ Public Class SubDisp_Chname
     End Sub
 
     Private Sub Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click, BtnCancel.Click
-        Dim names(94) As String
         Dim i As Integer
 
         If sender Is BtnOK Then
             DataGridView1.EndEdit()
             For i = 0 To 94
-                names(i) = CStr(DataGridView1.Rows(i).Cells(1).Value)
-                If Trim(names(i)) = "" OrElse Array.IndexOf(names, names(i)) < i Then
-                    MsgBox("Each unit needs a name of its own: " & Format(i, "00"), MsgBoxStyle.Exclamation)
-                    Exit Sub
-                End If
+                Chname(i) = CStr(DataGridView1.Rows(i).Cells(1).Value)
             Next
-            Array.Copy(names, Chname, 95)
             SaveData(NameOpenFile, Chname, 95)
             Refill(MainDisp.CmbCH)
             If Subdisp_SetFormLoad Then

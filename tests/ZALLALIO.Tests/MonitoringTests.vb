@@ -288,28 +288,6 @@ Public Class MonitoringTests
               End Sub)
     End Sub
 
-    <Fact>
-    Public Sub UnitNamesMustBeNonEmptyAndUnique()
-        Controllers("0 1", Regs(0) & Regs(1))
-        Start(Sub()
-                  Dim refused As Integer = 0
-                  Main.ChannelNameCToolStripMenuItem.PerformClick()
-                  Dim form As SubDisp_Chname = Forms.SubDisp_Chname
-                  Using Watch(Function(f As Form)
-                                  If MessageText(f) Is Nothing Then Return False
-                                  refused += 1
-                                  f.Close()
-                                  Return True
-                              End Function)
-                      For Each name As String In {"", " ", Hedar.Chname(0)}
-                          form.DataGridView1.Rows(40).Cells(1).Value = name
-                          form.BtnOK.PerformClick()
-                      Next
-                  End Using
-                  Assert.Equal(New Object() {3, True, Res("msg044") & "40"}, New Object() {refused, form.Visible, Hedar.Chname(40)})
-              End Sub)
-    End Sub
-
     ' The text of a mail with its quoted-printable encoding undone.
     Private Shared Function Decoded(ByVal mail As String) As String
         Return Text.RegularExpressions.Regex.Replace(mail.Replace("=" & vbCrLf, ""), "=([0-9A-F]{2})", Function(m) ChrW(Convert.ToInt32(m.Groups(1).Value, 16)))
