@@ -6,7 +6,7 @@ Public Class Opning
 
     Private Sub Opning_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LblName.Text = My.Resources.msg003
-        LblVersion.Text = "Version " & My.Application.Info.Version.ToString
+        LblVersion.Text = My.Resources.msg002 & " " & My.Application.Info.Version.ToString
         ' Lets communicate's first wait go on. Set only here: a later set would end SetSpeed's wait
         ' for SubDisp_Com at once.
         StepEnd = True

@@ -6,7 +6,7 @@ Public Class SubDisp_About
 
     Private Sub SubDisp_About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LblName.Text = My.Application.Info.Title
-        LblVersion.Text = "Version " & My.Application.Info.Version.ToString()
+        LblVersion.Text = My.Resources.msg002 & " " & My.Application.Info.Version.ToString()
     End Sub
 
 End Class
