@@ -29,6 +29,7 @@ Partial Module Hedar
     Public Const MAILEVTINDEXMAX As Short = 23
     Public Const MAINDATAGRIDCOLUMNMAX As Short = 15
     '-----------< 通信 >---------------
+    ' Stands in for winmm.dll's timeGetTime, which Linux lacks: milliseconds since system start.
     Public Function timeGetTime() As Integer
         Return Environment.TickCount
     End Function

@@ -9,7 +9,8 @@
 '                         "unit item value", item and value as 4 hex digits, e.g. "0 0080 00FA".
 '                         Lines starting with # are skipped.
 ' A read answers Chr(6) plus the 4 hex digits of the value; a write ("P") stores the value and
-' answers Chr(6); an absent unit, or a closed port, answers "".
+' answers Chr(6); an absent unit, or a closed port, answers "". A write of 0001 to register 007F
+' clears bit 8000 of the status registers 0083 and 0093.
 Namespace Shinkocomm
 
     Public Interface _STDComm
