@@ -89,10 +89,11 @@ Public Class MonitoringTests
                   SetRegister(0, &H80, 321)
                   SetRegister(1, &H83, 1)
                   RunUntil(Function() Cell(0, 2) = "321" AndAlso Main.DataGridView1.Rows(1).Cells(MainDisp.OUT1).Style.BackColor = Hedar.co7)
-                  ' A unit that failed 10 s ago, across the wrap of the millisecond counter, is past
-                  ' its 5 s warm-up; one that failed 1 s ago is not.
-                  Hedar.Timer1_Com_count(0) = Environment.TickCount + 4294967296.0# - 10000
-                  Hedar.Timer1_Com_count(1) = Environment.TickCount + 4294967296.0# - 1000
+                  ' A unit that failed 10 s ago is past its 5 s warm-up; one that failed 1 s ago is
+                  ' not. The stamps are Integer tick counts, wrapped from Integer.MaxValue to
+                  ' Integer.MinValue as the counter wraps.
+                  Hedar.Timer1_Com_count(0) = BitConverter.ToInt32(BitConverter.GetBytes(Environment.TickCount - 10000L), 0)
+                  Hedar.Timer1_Com_count(1) = BitConverter.ToInt32(BitConverter.GetBytes(Environment.TickCount - 1000L), 0)
                   Hedar.TracePowerAcessflg(0) = -1
                   Hedar.TracePowerAcessflg(1) = -1
                   RunUntil(Function() Hedar.TracePowerAcessflg(0) = 1)
