@@ -128,10 +128,10 @@ Partial Public Class MainDisp
             Case 7
                 WaitData = 0 'Ver2.0.0.2 Show()のタイミングが少し遅くなったため
                 ToolStripStatusLabel1.BackColor = Color.Orange 'Ver2.0.0.5
-                ' First reading of a verified unit. If the combo box shows this unit or is empty,
-                ' its settings are read in full behind the progress form; otherwise StartdataRead
-                ' is used.
-                If Devicechk(ReDevNo) = 1 And FirstData(ReDevNo) = 0 Then 'Ver2.1.1 ==>1
+                ' First reading of a verified unit, unless a read of settings is already running. If
+                ' the combo box shows this unit or is empty, its settings are read in full behind
+                ' the progress form; otherwise StartdataRead is used.
+                If Devicechk(ReDevNo) = 1 And FirstData(ReDevNo) = 0 And SetReadFlg = False Then 'Ver2.1.1 ==>1
                     If CmbCH.Text = Chname(ReDevNo) Or CmbCH.Text = Nothing Then
                         ReadState = 0
                         ReadDisp.Show()

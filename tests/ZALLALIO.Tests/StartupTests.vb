@@ -102,15 +102,24 @@ Public Class StartupTests
     <Fact>
     Public Sub MenuConnectedChangesTheListedUnits()
         ' The answer ticks the units of pick as they are when SubDisp_Device shows.
-        Dim pick() As Integer = {0, 1}
-        Controllers("0 1 2 3")
+        Dim pick() As Integer = {1, 4, 4, 4}
+        Controllers("1 4 8 23", "8 0080 0042", "23 0080 0017")
         Start(Sub(m)
-                  Assert.Equal(Names(0, 1), Listed())
-                  pick(1) = 3
+                  Assert.Equal(Names(1, 4), Listed())
+                  pick(1) = 8
+                  pick(2) = 23
+                  pick(3) = 30
+                  ' On a real line each exchange takes milliseconds, so Timer1 ticks while the new
+                  ' units' settings are read.
+                  Hedar.STDCom = CType(New SlowLine(Hedar.STDCom).GetTransparentProxy(), Shinkocomm.STDComm)
                   m.ConnectedToolStripMenuItem.PerformClick()
                   WaitFor(Function() Not Application.OpenForms.OfType(Of SubDisp_Device).Any())
-                  Assert.Equal(Names(0, 3), Listed())
-                  Assert.Equal({1S, 0S, 0S, 1S}, Hedar.Devicechk.Take(4))
+                  Assert.Equal(Names(1, 8, 23, 30), Listed())
+                  Assert.Equal({1S, 0S, 1S, 1S, -1S}, {Hedar.Devicechk(1), Hedar.Devicechk(4), Hedar.Devicechk(8), Hedar.Devicechk(23), Hedar.Devicechk(30)})
+                  m.RBtnChannel1.PerformClick()
+                  RunUntil(Function() CStr(m.DataGridView1.Rows(8).Cells(2).Value) = "66" AndAlso CStr(m.DataGridView1.Rows(4).Cells(0).Value) = "")
+                  m.TabCHNo.SelectedIndex = 1
+                  RunUntil(Function() CStr(m.DataGridView1.Rows(3).Cells(2).Value) = "23" AndAlso Equals(m.DataGridView1.Rows(10).Cells(1).Value, Res("Errmsg001")))
               End Sub, pick:=pick)
     End Sub
 
@@ -126,6 +135,25 @@ Public Class StartupTests
         Dim marks() As String = File.ReadAllLines(IO.Path.Combine(AppDir, Hedar.DataFile))
         Assert.Equal(Enumerable.Range(0, 95).Select(Function(i) If(i = 0 Or i = 2, "1", "0")), marks)
     End Sub
+
+    ' The stand-in's line with the time that each exchange takes on a real one.
+    Private Class SlowLine
+        Inherits Runtime.Remoting.Proxies.RealProxy
+
+        Private ReadOnly line As Shinkocomm.STDComm
+
+        Public Sub New(ByVal line As Shinkocomm.STDComm)
+            MyBase.New(GetType(Shinkocomm.STDComm))
+            Me.line = line
+        End Sub
+
+        Public Overrides Function Invoke(ByVal msg As Runtime.Remoting.Messaging.IMessage) As Runtime.Remoting.Messaging.IMessage
+            Dim c As Runtime.Remoting.Messaging.IMethodCallMessage = CType(msg, Runtime.Remoting.Messaging.IMethodCallMessage)
+            If c.MethodName = "RWcomm" Then Thread.Sleep(3)
+            Return New Runtime.Remoting.Messaging.ReturnMessage(c.MethodBase.Invoke(line, c.Args), c.Args, c.ArgCount, c.LogicalCallContext, c)
+        End Function
+
+    End Class
 
     ' The scan keeps a unit only for model 1526 with version 1 to 3, and says why it drops one; a
     ' unit listed but silent stays listed as -1 (a silent unit not chosen is dropped: see the first
