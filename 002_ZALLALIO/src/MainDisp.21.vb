@@ -556,6 +556,16 @@ Partial Public Class MainDisp
 
     End Sub
 
+    '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
+    'Execution results:repaint a cell whose style colour changed (Mono's
+    '                  grid raises this event for it but does not repaint)
+    'Arguments:   DataGridView1_CellStyleChanged
+    'Return values:none
+    '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
+    Private Sub DataGridView1_CellStyleChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellStyleChanged
+        DataGridView1.InvalidateCell(e.ColumnIndex, e.RowIndex)
+    End Sub
+
     Private Sub RBtnChannel1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBtnChannel1.CheckedChanged
 
     End Sub

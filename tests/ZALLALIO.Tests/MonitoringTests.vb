@@ -24,6 +24,15 @@ Public Class MonitoringTests
         Return CStr(Main.DataGridView1.Rows(row).Cells(col).Value)
     End Function
 
+    ' The colour drawn on the screen inside a cell of the list, off its text.
+    Private Shared Function Drawn(ByVal row As Integer, ByVal col As Integer) As Integer
+        Dim r As Rectangle = Main.DataGridView1.RectangleToScreen(Main.DataGridView1.GetCellDisplayRectangle(col, row, False))
+        Using b As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(b)
+            g.CopyFromScreen(r.Left + 3, r.Top + 3, 0, 0, New Size(1, 1))
+            Return b.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
+
     <Fact>
     Public Sub OverviewListShowsEachUnitByChannelAndPage()
         ' Unit 0: outputs OUT1/OUT2 (CNTBLK1 1), input block 4 (state msg399, msg390), CH2 output
@@ -40,8 +49,12 @@ Public Class MonitoringTests
                   ' One channel: one row a unit, twenty units a page; unit 25 is row 5 of page 1.
                   Main.RBtnChannel1.PerformClick()
                   RunUntil(Function() Cell(1, 0) = Hedar.Chname(1) AndAlso Cell(1, 2) = "100")
+                  ' A lamp that a poll lights is drawn lit, the one beside it unlit; on the next page
+                  ' the row of an absent unit draws no lamp.
+                  SetRegister(1, &H83, &H2000)
+                  RunUntil(Function() Drawn(1, MainDisp.AT) = Hedar.co6.ToArgb() AndAlso Drawn(1, MainDisp.HB1) = Color.White.ToArgb())
                   Main.TabCHNo.SelectedIndex = 1
-                  RunUntil(Function() Cell(5, 0) = Hedar.Chname(25) AndAlso Cell(5, 2) = "50" AndAlso Cell(0, 0) = "")
+                  RunUntil(Function() Cell(5, 0) = Hedar.Chname(25) AndAlso Cell(5, 2) = "50" AndAlso Cell(0, 0) = "" AndAlso Drawn(1, MainDisp.AT) = Color.White.ToArgb())
               End Sub)
     End Sub
 
