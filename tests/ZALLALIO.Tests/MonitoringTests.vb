@@ -20,10 +20,6 @@ Public Class MonitoringTests
         Return s
     End Function
 
-    Private Shared Function Cell(ByVal row As Integer, ByVal col As Integer) As String
-        Return CStr(Main.DataGridView1.Rows(row).Cells(col).Value)
-    End Function
-
     ' The colour drawn on the screen inside a cell of the list, off its text.
     Private Shared Function Drawn(ByVal row As Integer, ByVal col As Integer) As Integer
         Dim r As Rectangle = Main.DataGridView1.RectangleToScreen(Main.DataGridView1.GetCellDisplayRectangle(col, row, False))

@@ -117,9 +117,9 @@ Public Class StartupTests
                   Assert.Equal(Names(1, 8, 23, 30), Listed())
                   Assert.Equal({1S, 0S, 1S, 1S, -1S}, {Hedar.Devicechk(1), Hedar.Devicechk(4), Hedar.Devicechk(8), Hedar.Devicechk(23), Hedar.Devicechk(30)})
                   m.RBtnChannel1.PerformClick()
-                  RunUntil(Function() CStr(m.DataGridView1.Rows(8).Cells(2).Value) = "66" AndAlso CStr(m.DataGridView1.Rows(4).Cells(0).Value) = "")
+                  RunUntil(Function() Cell(8, 2) = "66" AndAlso Cell(4, 0) = "")
                   m.TabCHNo.SelectedIndex = 1
-                  RunUntil(Function() CStr(m.DataGridView1.Rows(3).Cells(2).Value) = "23" AndAlso Equals(m.DataGridView1.Rows(10).Cells(1).Value, Res("Errmsg001")))
+                  RunUntil(Function() Cell(3, 2) = "23" AndAlso Cell(10, 1) = Res("Errmsg001"))
               End Sub, pick:=pick)
     End Sub
 

@@ -25,6 +25,11 @@ Module Ui
         End Get
     End Property
 
+    ' The text of a cell of the main window's list.
+    Function Cell(ByVal row As Integer, ByVal col As Integer) As String
+        Return CStr(Forms.MainDisp.DataGridView1.Rows(row).Cells(col).Value)
+    End Function
+
     ' The program's resource string of this name.
     Function Res(ByVal name As String) As String
         Return ZALLALIO.My.Resources.Resources.ResourceManager.GetString(name)
