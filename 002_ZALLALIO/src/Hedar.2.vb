@@ -283,6 +283,7 @@ Partial Module Hedar
                 ' before rewriting.
                 If File.Exists(EVTColorFile) Then
                     '「読み取り専用」属性を外す
+                    fileAttr = GetAttr(EVTColorFile)
                     newAttr = fileAttr And Not FileAttribute.ReadOnly
                     File.SetAttributes(EVTColorFile, newAttr)
                 End If
@@ -486,6 +487,7 @@ Partial Module Hedar
         For i = 1 To 164 + 1
             Input(filenumber, inifile_data(i))
         Next i
+        FileClose(filenumber)
         i = 0
         ' The stored values are Win32 COLORREFs as built by RGB, with red in the low byte:
         ' RGB(199, 21, 133) = 199 + 21*256 + 133*65536 = 8721863.
