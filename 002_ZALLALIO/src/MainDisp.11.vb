@@ -230,15 +230,14 @@ Partial Public Class MainDisp
         LblTs(97).Text = "%"
         LblTs(107).Text = "%"
 
-        ' Runs after the input-type select and always overwrites labels 52 and 53. Their final
-        ' text therefore depends only on setting 51: a value of 2 gives "%", and any other value
-        ' gives msg091, whatever the input type.
+        ' Runs after the input-type select. When setting 51 is 2, labels 52 and 53 show "%";
+        ' any other value gives them the same unit as label 1, taken from the input type.
         If Hedar.setdata(DevNo, 51) = 2 Then
             LblTs(52).Text = "%"
             LblTs(53).Text = "%"
         Else
-            LblTs(52).Text = My.Resources.msg091
-            LblTs(53).Text = My.Resources.msg091
+            LblTs(52).Text = LblTs(1).Text
+            LblTs(53).Text = LblTs(1).Text
         End If
 
         ' Setting 55 picks the unit for labels 56, 57 and 59. A value of 0 gives msg273, and any
