@@ -98,7 +98,7 @@ Partial Public Class MainDisp
             Me.LblSets(39).Visible = False
             Me.Lbls(39).Visible = False
             Me.LblTs(39).Visible = False
-            Hedar.VisibleSet(39) = True
+            Hedar.VisibleSet(39) = False
 
         Else
             Me.LblSets(19).Visible = False
@@ -642,14 +642,14 @@ Partial Public Class MainDisp
             Me.LblTs(90).Visible = False
             Me.LblTs(96).Visible = True
 
-            Hedar.VisibleSet(67) = True 'DI17	61	入力フィルタ / アラームタイプ
+            Hedar.VisibleSet(67) = False 'DI17	61	入力フィルタ / アラームタイプ
             Hedar.VisibleSet(70) = True  'DI19	70	上限スケール
             Hedar.VisibleSet(71) = True
-            Hedar.VisibleSet(72) = True
-            Hedar.VisibleSet(73) = True
+            Hedar.VisibleSet(72) = False
+            Hedar.VisibleSet(73) = False
             Hedar.VisibleSet(88) = True
             Hedar.VisibleSet(89) = True
-            Hedar.VisibleSet(90) = True
+            Hedar.VisibleSet(90) = False
             Hedar.VisibleSet(96) = True
         End If
 
