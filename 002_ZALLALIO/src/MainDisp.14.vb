@@ -339,6 +339,7 @@ Partial Public Class MainDisp
                 VisibleSet(70) = True
                 VisibleSet(71) = True
                 VisibleSet(72) = True
+                VisibleSet(73) = False
             ElseIf setdata(SelCh, 70) = 0S And setdata(SelCh, 71) <> 0S Then
                 LblSets(67).Visible = True
                 LblSets(70).Visible = True
@@ -360,6 +361,7 @@ Partial Public Class MainDisp
                 VisibleSet(70) = True
                 VisibleSet(71) = True
                 VisibleSet(72) = False         ''''''''''''''''''20090602 追加
+                VisibleSet(73) = True
             ElseIf setdata(SelCh, 70) = 0S And setdata(SelCh, 71) = 0S Then
                 LblSets(67).Visible = True
                 LblSets(70).Visible = True
@@ -380,6 +382,7 @@ Partial Public Class MainDisp
                 VisibleSet(70) = True
                 VisibleSet(71) = True
                 VisibleSet(72) = False          '''''''''''''''''''20090602 追加
+                VisibleSet(73) = True
 
             ElseIf setdata(SelCh, 70) <> 0S And setdata(SelCh, 71) = 0S Then
                 LblSets(67).Visible = False
