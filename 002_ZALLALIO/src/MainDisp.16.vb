@@ -325,6 +325,7 @@ Partial Public Class MainDisp
                 If TimerChart.Enabled = True Then TimerChart.Enabled = False
             End If
         End If
+        PG.Dispose()
         '---2chタンクが空いている場合はOFFとする----
         For K = 0 To 94
             If Devicechk(K) = 1 Or Devicechk(K) = 2 Then
@@ -449,6 +450,7 @@ Partial Public Class MainDisp
                 If TimerChart.Enabled = True Then TimerChart.Enabled = False
             End If
         End If
+        PG.Dispose()
         '---2chタンクが空いている場合はOFFとする----
         For K = 0 To 94
             If Devicechk(K) = 1 Or Devicechk(K) = 2 Then
