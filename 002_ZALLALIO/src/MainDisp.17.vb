@@ -358,6 +358,7 @@ Partial Public Class MainDisp
         For i = 1 To 9
             g.DrawLine(Pens.Silver, (i * 70), 0, (i * 70), 250)
         Next i
+        g.Dispose()
 
 
         If Opt_01.Checked = True Then
