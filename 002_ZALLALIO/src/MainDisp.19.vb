@@ -24,6 +24,7 @@ Partial Public Class MainDisp
         '描画領域を取得します
         Dim g As Graphics = Me.PictureBox1.CreateGraphics
         Dim i As Integer
+        Dim linePen As System.Drawing.Pen = Nothing
 
         'スケール
         Static dotcanmeno As Integer = 1
@@ -147,21 +148,25 @@ Partial Public Class MainDisp
                                     '起動ignor
                                     If Hedar.updateNo_PV1(i) >= dotcanmeno And TraceExPV1(i) >= 2 Then
                                         '線を描く
-                                        g.DrawLine(New System.Drawing.Pen(Hedar.CH1PVco(i)),
+                                        linePen = New System.Drawing.Pen(Hedar.CH1PVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1PVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1PVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         'Dotcount_flgは、描画していいか否か
                                         '既に描画されていればfalseとしておく
                                         Hedar.Dotcount_flg1(i, Hedar.Dotcount) = False
                                     Else
                                         '初回描画
-                                        g.DrawLine(New System.Drawing.Pen(Hedar.CH1PVco(i)),
+                                        linePen = New System.Drawing.Pen(Hedar.CH1PVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         ' Without a joinable previous point, only a zero-length
                                         ' segment at the new point is drawn. The flag stays True,
                                         ' so this tick counts as not drawn.
@@ -259,21 +264,25 @@ Partial Public Class MainDisp
 
                                     If Hedar.updateNo_SV1(i) >= dotcanmeno And TraceExSV1(i) >= 2 Then
                                         '起動ignor
-                                        g.DrawLine(New System.Drawing.Pen(Hedar.CH1SVco(i)),
+                                        linePen = New System.Drawing.Pen(Hedar.CH1SVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1SVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1SVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         'Dotcount_flgは、描画していいか否か
                                         '既に描画されていればfalseとしておく
                                         Hedar.Dotcount_flg2(i, Hedar.Dotcount) = False
                                     Else
                                         '初回描画
-                                        g.DrawLine(New System.Drawing.Pen(Hedar.CH1SVco(i)),
+                                        linePen = New System.Drawing.Pen(Hedar.CH1SVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg2(i, Hedar.Dotcount) = True
                                     End If
                                 Else
@@ -346,11 +355,13 @@ Partial Public Class MainDisp
                                     If Hedar.updateNo_MV1(i) >= dotcanmeno And
                                        TraceExMV1(i) >= 2 Then
                                         '起動ignor
-                                        g.DrawLine(New System.Drawing.Pen(Hedar.CH1MVco(i)),
+                                        linePen = New System.Drawing.Pen(Hedar.CH1MVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1MVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1MVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg3(i, Hedar.Dotcount) = False
                                     Else
                                         ' For MV no point is drawn when the segment cannot be
@@ -425,12 +436,14 @@ Partial Public Class MainDisp
                                     End If
                                     If Hedar.updateNo_MV2(i) >= dotcanmeno And TraceExMV2(i) >= 2 Then
                                         '起動ignor
-                                        g.DrawLine(New System.Drawing.Pen(
-                                                              Hedar.CH1MV2co(i)),
+                                        linePen = New System.Drawing.Pen(
+                                                              Hedar.CH1MV2co(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH1MVX3(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVY3(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVX4(i, Hedar.Dotcount),
                                                               Hedar.CH1MVY4(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg4(i, Hedar.Dotcount) = False
                                     Else
                                         Hedar.Dotcount_flg4(i, Hedar.Dotcount) = True
@@ -508,20 +521,24 @@ Partial Public Class MainDisp
 
                                     If Hedar.updateNo_PV2(i) >= dotcanmeno And TraceExPV2(i) >= 2 Then
                                         '起動ignor
-                                        g.DrawLine(New System.Drawing.Pen(
-                                                              Hedar.CH2PVco(i)),
+                                        linePen = New System.Drawing.Pen(
+                                                              Hedar.CH2PVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH2PVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2PVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg5(i, Hedar.Dotcount) = False
                                     Else
-                                        g.DrawLine(New System.Drawing.Pen(
-                                                              Hedar.CH2PVco(i)),
+                                        linePen = New System.Drawing.Pen(
+                                                              Hedar.CH2PVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg5(i, Hedar.Dotcount) = True
                                     End If
                                     '  既に描画されていればfalseとしておく
@@ -604,20 +621,24 @@ Partial Public Class MainDisp
                                     End If
                                     If Hedar.updateNo_SV2(i) >= dotcanmeno And TraceExSV2(i) >= 2 Then
                                         '起動ignor
-                                        g.DrawLine(New System.Drawing.Pen(
-                                                              Hedar.CH2SVco(i)),
+                                        linePen = New System.Drawing.Pen(
+                                                              Hedar.CH2SVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH2SVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2SVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg6(i, Hedar.Dotcount) = False
                                     Else
-                                        g.DrawLine(New System.Drawing.Pen(
-                                                              Hedar.CH2SVco(i)),
+                                        linePen = New System.Drawing.Pen(
+                                                              Hedar.CH2SVco(i))
+                                        g.DrawLine(linePen,
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount))
+                                        linePen.Dispose()
                                         Hedar.Dotcount_flg6(i, Hedar.Dotcount) = True
                                     End If
                                 Else
@@ -700,12 +721,14 @@ Partial Public Class MainDisp
                                         End If
                                         If Hedar.updateNo_MV2(i) >= dotcanmeno And TraceExMV2(i) >= 2 Then
                                             '起動ignor
-                                            g.DrawLine(New System.Drawing.Pen(
-                                                                  Hedar.CH2MVco(i)),
+                                            linePen = New System.Drawing.Pen(
+                                                                  Hedar.CH2MVco(i))
+                                            g.DrawLine(linePen,
                                                                   Hedar.CH2MVX1(i, Hedar.Dotcount - 1),
                                                                   Hedar.CH2MVY1(i, Hedar.Dotcount - 1),
                                                                   Hedar.CH2MVX2(i, Hedar.Dotcount),
                                                                   Hedar.CH2MVY2(i, Hedar.Dotcount))
+                                            linePen.Dispose()
                                             Hedar.Dotcount_flg7(i, Hedar.Dotcount) = False
                                         Else
                                             Hedar.Dotcount_flg7(i, Hedar.Dotcount) = True
@@ -808,6 +831,7 @@ Partial Public Class MainDisp
             End If
 
         End If
+        g.Dispose()
         ' Keeps normal completion from falling into the error handler.
         Exit Sub
 
@@ -831,6 +855,8 @@ TraceErr:
                 Hedar.LogErrflg = False
             End If
         End If
+        If linePen IsNot Nothing Then linePen.Dispose()
+        g.Dispose()
 
     End Sub
 
