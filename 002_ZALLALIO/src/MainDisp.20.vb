@@ -21,6 +21,7 @@ Partial Public Class MainDisp
         Dim e As Integer
         Dim fileNo As Integer
         Dim g As System.Drawing.Graphics = PictureBox1.CreateGraphics
+        g.Dispose()
         ' CNT is never assigned in this method, so it stays 0. Any channel whose update number is
         ' 0 or less is logged as an empty field instead of a value, in both the first and the
         ' appended rows.
@@ -398,6 +399,7 @@ Partial Public Class MainDisp
         Exit Sub
         'エラー時
 ErrHand:
+        If fileNo <> 0 Then FileClose(fileNo)
         ' Error 75 is the Visual Basic path/file access error, reported to the user with msg054.
         If Err.Number = 75 Then
             ' LogErrflg stays True while the modal message box is open, so a call that re-enters
