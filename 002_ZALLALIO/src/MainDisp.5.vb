@@ -133,11 +133,11 @@ Partial Public Class MainDisp
                         ErrSW(DevNo, 20) = 1
                     End If
                 Else
-                    ' DOWN + 5 is slot 20, the same flag as code "5", so either one suppresses the
-                    ' other's history entry until a good reply.
-                    If ErrSW(DevNo, DOWN + 5) = 0 Then
+                    ' DOWN + 6 is slot 21, a flag of its own, so this entry and the code "5" entry
+                    ' are each written once until a good reply.
+                    If ErrSW(DevNo, DOWN + 6) = 0 Then
                         HistoryWrite(DevNo, 41)
-                        ErrSW(DevNo, DOWN + 5) = 1
+                        ErrSW(DevNo, DOWN + 6) = 1
                     End If
                 End If
 
