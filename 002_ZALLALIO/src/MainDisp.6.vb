@@ -540,9 +540,9 @@ ErrHandler:
 
             ' An empty or malformed address makes this constructor throw, and the Catch below then
             ' handles it like a failed send.
-            Dim msgMail As New MailMessage(fromAddr, toAddr)
+            Using msgMail As New MailMessage(fromAddr, toAddr)
             ' With only a host given, SmtpClient uses port 25.
-            Dim oSmtp As New SmtpClient(MailUser(0))
+            Using oSmtp As New SmtpClient(MailUser(0))
 
             With msgMail
                 ' SMTP を使用すると文字化けしないために設定
@@ -557,7 +557,8 @@ ErrHandler:
             ' Send blocks until the server accepts the message or fails. A failure only shows a
             ' modal message, and the alarm text is not kept for a retry.
             oSmtp.Send(msgMail)
-            msgMail.Dispose()
+            End Using
+            End Using
 
         Catch ex As Exception
             'エラーの場合
@@ -611,6 +612,7 @@ ErrHandler:
             If IO.File.Exists(historyname) Then
                 ' The read-only flag must be removed first, or opening the file for output would
                 ' fail.
+                hAttr = GetAttr(historyname)
                 newAttr = hAttr And (Not FileAttribute.ReadOnly)
                 IO.File.SetAttributes(historyname, CType(newAttr, IO.FileAttributes))
             End If
