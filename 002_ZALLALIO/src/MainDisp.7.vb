@@ -7,7 +7,7 @@ Partial Public Class MainDisp
     Public Sub statecomchk(ByVal DevNo As Integer)
 
         ' COM イベントチェック禁止
-        STDCom.EventsCheck = True
+        STDCom.EventsCheck = False
 
         '///// RL1,2,3 And SW1,2,3 Ch1 /////
         '///// ALARM STATUS UNIT STATUS /////
