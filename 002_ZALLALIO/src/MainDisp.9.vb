@@ -25,7 +25,7 @@ Partial Public Class MainDisp
         Dim Error_flg2 As Boolean       '計装警報2状態(IN2)
         Dim Error_flg4 As Boolean       '計装警報4状態(IN2)
 
-        ' Any runtime error, such as CInt on text that is not a number, jumps to EndSub and Resume
+        ' Any runtime error, such as CDbl on text that is not a number, jumps to EndSub and Resume
         ' Next continues at the statement after the failing one. A bad reading therefore skips
         ' only that one assignment, and the gauge keeps its previous height or position.
         On Error GoTo EndSub
@@ -156,9 +156,9 @@ Partial Public Class MainDisp
 
                             BGraph2(kaisu).Visible = True
                             If Ch1Low = False And Ch1High = False Then
-                                Dim CHLmv As Double
-                                Dim Scale_Max As Double
-                                Dim Scale_Min As Double
+                                Dim CHLmv As Double = Double.NaN
+                                Dim Scale_Max As Double = Double.NaN
+                                Dim Scale_Min As Double = Double.NaN
                                 Dim Graph_hight As Double
                                 Dim No_Gun As Double
                                 Dim Bar_Hgt As Double
@@ -166,15 +166,14 @@ Partial Public Class MainDisp
                                 Dim Bar_Top As Double
 
                                 BGraph2(kaisu).CH1LCrtVal.Text = Hedar.MakeTextdata(w, 112) 'コモンバージョン2から追加(小数点考慮)
-                                ' CInt turns the reading into a whole number before it is stored
-                                ' as a Double, so "12.6" becomes 13 and decimals do not move the
-                                ' bar. Text that is "----" or empty fails here and goes to the
+                                ' CDbl keeps the decimals of the reading, so "12.6" stays 12.6.
+                                ' Text that is "----" or empty fails here and goes to the
                                 ' handler.
-                                CHLmv = CInt(Hedar.MakeTextdata(w, 112))      '現在値を浮動小数点型に変換
+                                CHLmv = CDbl(Hedar.MakeTextdata(w, 112))      '現在値を浮動小数点型に変換
                                 ' The scale is read back from the label text set above, so LMax
                                 ' and LMin must be assigned before this block.
-                                Scale_Max = CInt(BGraph2(kaisu).LMax.Text)                 '最大目盛り値を浮動小数点型に変換
-                                Scale_Min = CInt(BGraph2(kaisu).LMin.Text)                 '最小目盛り値を浮動小数点型に変換
+                                Scale_Max = CDbl(BGraph2(kaisu).LMax.Text)                 '最大目盛り値を浮動小数点型に変換
+                                Scale_Min = CDbl(BGraph2(kaisu).LMin.Text)                 '最小目盛り値を浮動小数点型に変換
                                 Graph_hight = BGraph2(kaisu).LBack.Height       '(黒い部分の)背景の高さを浮動小数点型に変換
                                 ' If both scale ends are equal, No_Gun is 0 and the Double
                                 ' division gives Infinity or NaN rather than an error. The CInt at
@@ -211,9 +210,9 @@ Partial Public Class MainDisp
                                 BGraph2(kaisu).LBar.Location = New Point(ALM4, 31)      '位置を設定
                             End If
                             If Ch2Low = False And Ch2High = False Then
-                                Dim CH2Lmv As Double
-                                Dim Scale_Max As Double
-                                Dim Scale_Min As Double
+                                Dim CH2Lmv As Double = Double.NaN
+                                Dim Scale_Max As Double = Double.NaN
+                                Dim Scale_Min As Double = Double.NaN
                                 Dim Graph_hight As Double
                                 Dim No_Gun As Double
                                 Dim Bar_Hgt As Double
@@ -221,9 +220,9 @@ Partial Public Class MainDisp
                                 Dim Bar_Top As Double
 
                                 BGraph2(kaisu).CH2LCrtVal.Text = Hedar.MakeTextdata(w, 119) 'コモンバージョン2から追加(小数点考慮)
-                                CH2Lmv = CInt(Hedar.MakeTextdata(w, 119))     '現在値を浮動小数点型に変換
-                                Scale_Max = CInt(BGraph2(kaisu).LMax2.Text)                '最大目盛り値を浮動小数点型に変換
-                                Scale_Min = CInt(BGraph2(kaisu).LMin2.Text)                '最小目盛り値を浮動小数点型に変換
+                                CH2Lmv = CDbl(Hedar.MakeTextdata(w, 119))     '現在値を浮動小数点型に変換
+                                Scale_Max = CDbl(BGraph2(kaisu).LMax2.Text)                '最大目盛り値を浮動小数点型に変換
+                                Scale_Min = CDbl(BGraph2(kaisu).LMin2.Text)                '最小目盛り値を浮動小数点型に変換
                                 Graph_hight = BGraph2(kaisu).LBack2.Height      '(黒い部分の)背景の高さを浮動小数点型に変換
                                 No_Gun = Scale_Max - Scale_Min                              '目盛り数 = 最大目盛り値 - 最少目盛り値
                                 Bar_Hgt = Graph_hight / No_Gun                  '１目盛り分の大きさを算出
@@ -354,9 +353,9 @@ Partial Public Class MainDisp
                             BGraph(kaisu).LMin.Text = Min
                             BGraph(kaisu).Visible = True
                             If Ch1Low = False And Ch1High = False Then
-                                Dim CHLmv As Double
-                                Dim Scale_Max As Double
-                                Dim Scale_Min As Double
+                                Dim CHLmv As Double = Double.NaN
+                                Dim Scale_Max As Double = Double.NaN
+                                Dim Scale_Min As Double = Double.NaN
                                 Dim Graph_hight As Double
                                 Dim No_Gun As Double
                                 Dim Bar_Hgt As Double
@@ -364,9 +363,9 @@ Partial Public Class MainDisp
                                 Dim Bar_Top As Double
 
                                 BGraph(kaisu).LCrtVal.Text = Hedar.MakeTextdata(w, 112) 'コモンバージョン2から追加(小数点考慮)
-                                CHLmv = CInt(Hedar.MakeTextdata(w, 112))     '現在値を浮動小数点型に変換
-                                Scale_Max = CInt(BGraph(kaisu).LMax.Text)                 '最大目盛り値を浮動小数点型に変換
-                                Scale_Min = CInt(BGraph(kaisu).LMin.Text)                 '最小目盛り値を浮動小数点型に変換
+                                CHLmv = CDbl(Hedar.MakeTextdata(w, 112))     '現在値を浮動小数点型に変換
+                                Scale_Max = CDbl(BGraph(kaisu).LMax.Text)                 '最大目盛り値を浮動小数点型に変換
+                                Scale_Min = CDbl(BGraph(kaisu).LMin.Text)                 '最小目盛り値を浮動小数点型に変換
                                 Graph_hight = BGraph(kaisu).LBack.Height       '(黒い部分の)背景の高さを浮動小数点型に変換
                                 No_Gun = Scale_Max - Scale_Min                              '目盛り数 = 最大目盛り値 - 最少目盛り値
                                 Bar_Hgt = Graph_hight / No_Gun                      '１目盛り分の大きさを算出
@@ -500,9 +499,9 @@ Partial Public Class MainDisp
                                 BGraph(kaisu).LMin.Text = Min2
                                 BGraph(kaisu).Visible = True
                                 If Ch2Low = False And Ch2High = False Then
-                                    Dim CH2Lmv As Double
-                                    Dim Scale_Max As Double
-                                    Dim Scale_Min As Double
+                                    Dim CH2Lmv As Double = Double.NaN
+                                    Dim Scale_Max As Double = Double.NaN
+                                    Dim Scale_Min As Double = Double.NaN
                                     Dim Graph_hight As Double
                                     Dim No_Gun As Double
                                     Dim Bar_Hgt As Double
@@ -510,9 +509,9 @@ Partial Public Class MainDisp
                                     Dim Bar_Top As Double
 
                                     BGraph(kaisu).LCrtVal.Text = Hedar.MakeTextdata(w, 119) 'コモンバージョン2から追加(小数点考慮)
-                                    CH2Lmv = CInt(Hedar.MakeTextdata(w, 119))     '現在値を浮動小数点型に変換
-                                    Scale_Max = CInt(BGraph(kaisu).LMax.Text)                '最大目盛り値を浮動小数点型に変換
-                                    Scale_Min = CInt(BGraph(kaisu).LMin.Text)                '最小目盛り値を浮動小数点型に変換
+                                    CH2Lmv = CDbl(Hedar.MakeTextdata(w, 119))     '現在値を浮動小数点型に変換
+                                    Scale_Max = CDbl(BGraph(kaisu).LMax.Text)                '最大目盛り値を浮動小数点型に変換
+                                    Scale_Min = CDbl(BGraph(kaisu).LMin.Text)                '最小目盛り値を浮動小数点型に変換
                                     Graph_hight = BGraph(kaisu).LBack.Height      '(黒い部分の)背景の高さを浮動小数点型に変換
                                     No_Gun = Scale_Max - Scale_Min                            '目盛り数 = 最大目盛り値 - 最少目盛り値
                                     Bar_Hgt = Graph_hight / No_Gun                     '１目盛り分の大きさを算出
