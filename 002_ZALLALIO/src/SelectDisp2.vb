@@ -16,7 +16,7 @@ Public Class SelectDisp2
                     loadstr = 242
                 ElseIf Hedar.setdata(Hedar.SelCh3, 68) <> 0 And Hedar.setdata(Hedar.SelCh3, 70) = 0 And Hedar.setdata(Hedar.SelCh3, 71) <> 0 Then
                     loadstr = 244
-                ElseIf Hedar.setdata(Hedar.SelCh3, 68) <> 0 And Hedar.setdata(Hedar.SelCh3, 71) = 0 And Hedar.setdata(Hedar.SelCh3, 71) = 0 Then
+                ElseIf Hedar.setdata(Hedar.SelCh3, 68) <> 0 And Hedar.setdata(Hedar.SelCh3, 70) = 0 And Hedar.setdata(Hedar.SelCh3, 71) = 0 Then
                     loadstr = 244
                 End If
                 Lbl_Type.Text = My.Resources.msg350
