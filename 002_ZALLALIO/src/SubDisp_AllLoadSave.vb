@@ -135,7 +135,7 @@ Public Class SubDisp_AllLoadSave
 
                             ' Old layouts ask first. No re-enables the buttons and leaves with
                             ' nothing sent.
-                            Sqno = MsgBox(My.Resources.msg712, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, My.Resources.msg718)
+                            Sqno = MsgBox(My.Resources.msg712, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, My.Resources.msg718)
                             If Sqno <> MsgBoxResult.Yes Then
                                 LoadCancelFlg = False
                                 '設定タグオンにする
@@ -314,14 +314,14 @@ Public Class SubDisp_AllLoadSave
                                     ' skips this unit only, and the loop goes on.
                                     If RD_Prs(i) <> 1526 Then
 
-                                        Sqno = MsgBox(Chname(i) & ": " & My.Resources.msg702, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, My.Resources.msg007)
+                                        Sqno = MsgBox(Chname(i) & ": " & My.Resources.msg702, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, My.Resources.msg007)
                                         If Sqno <> MsgBoxResult.Yes Then
                                             filessello = False
                                         End If
                                     Else
                                         If RD_Ver(i) <> RD_VER_number(i) Or Rd_RVer(i) <> RD_RVER_number(i) Then
 
-                                            Sqno = MsgBox(Chname(i) & ": " & My.Resources.msg702, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, My.Resources.msg007)
+                                            Sqno = MsgBox(Chname(i) & ": " & My.Resources.msg702, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, My.Resources.msg007)
                                             If Sqno <> MsgBoxResult.Yes Then
                                                 filessello = False
                                             End If
@@ -340,7 +340,7 @@ Public Class SubDisp_AllLoadSave
                                         ' This is asked when the file's entries 127, 128 and
                                         ' 130–135 differ from the unit's live block layout. No
                                         ' skips this unit only.
-                                        Sqno = MsgBox(My.Resources.msg708, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, My.Resources.msg007)
+                                        Sqno = MsgBox(My.Resources.msg708, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, My.Resources.msg007)
                                         If Sqno <> MsgBoxResult.Yes Then
                                             filessello = False
                                         End If
