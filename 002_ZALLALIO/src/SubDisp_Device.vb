@@ -215,8 +215,9 @@ Public Class SubDisp_Device
                         .TabCHNo.Visible = True
                     Else
                         .Label1.Visible = False
+                        SubDisp_Set.Label1.Visible = False
                         .CmbCH.Visible = False
-                        SubDisp_Set.CmbCH.Visible = True
+                        SubDisp_Set.CmbCH.Visible = False
                         .GroupBox2.Visible = False
                         .TabCHNo.Visible = False
                     End If
