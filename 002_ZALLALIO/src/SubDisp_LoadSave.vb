@@ -339,8 +339,8 @@ Public Class SubDisp_LoadSave
                             Else
                                 'モニター〆機能は常に読み込む
                                 CopyPara(16)
-                                CopyPara(81)
-                                CopyPara(51)
+                                If BLoadok Then CopyPara(81)
+                                If BLoadok Then CopyPara(51)
                             End If
 
                             For N = 0 To UBound(CPara)
@@ -367,7 +367,7 @@ Public Class SubDisp_LoadSave
 
                                     ElseIf OpPara_ver < 1002 And CPara(N) > 110 Then
 
-                                    Else
+                                    ElseIf BLoadok Then
                                         CopyPara(CPara(N))
                                     End If
                                     ' CopyPara clears BLoadok when the status bits are set, on a
