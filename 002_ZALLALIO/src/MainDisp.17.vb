@@ -40,6 +40,7 @@ Partial Public Class MainDisp
             If File.Exists("WCLChart.dat") = True Then
                 ' The read-only flag has to be cleared before the file is opened for Output, which
                 ' truncates and rewrites it.
+                attr = GetAttr("WCLChart.dat")
                 File.SetAttributes("WCLChart.dat", attr And Not FileAttribute.ReadOnly)
             End If
 
@@ -91,6 +92,7 @@ Partial Public Class MainDisp
         Dim attr As FileAttribute
         If Demoflg = False Then
             If File.Exists("WCLChart.dat") = True Then
+                attr = GetAttr("WCLChart.dat")
                 File.SetAttributes("WCLChart.dat", attr And Not FileAttribute.ReadOnly)
             End If
 
@@ -137,6 +139,7 @@ Partial Public Class MainDisp
         Dim attr As FileAttribute
         If Demoflg = False Then
             If File.Exists("WCLChart.dat") = True Then
+                attr = GetAttr("WCLChart.dat")
                 File.SetAttributes("WCLChart.dat", attr And Not FileAttribute.ReadOnly)
             End If
 
@@ -251,6 +254,7 @@ Partial Public Class MainDisp
         ' Unlike the other handlers, this clears read-only even in demo mode. The file itself is
         ' written only outside demo mode.
         If File.Exists("WCLChart.dat") = True Then
+            attr = GetAttr("WCLChart.dat")
             File.SetAttributes("WCLChart.dat", attr And Not FileAttribute.ReadOnly)
         End If
 
@@ -293,6 +297,7 @@ Partial Public Class MainDisp
         Dim attr As FileAttribute
         If Demoflg = False Then
             If File.Exists("WCLChart.dat") = True Then
+                attr = GetAttr("WCLChart.dat")
                 File.SetAttributes("WCLChart.dat", attr And Not FileAttribute.ReadOnly)
             End If
 
