@@ -1572,14 +1572,14 @@ exitsub:
         LblTs(89).Text = "%"
         LblTs(97).Text = "%"
         LblTs(107).Text = "%"
-        ' This runs after the type switch, so items 52 and 53 always end with one of these two
-        ' texts, whatever the switch wrote.
+        ' This runs after the type switch. When setting 51 is 2, items 52 and 53 show "%"; any
+        ' other value gives them the unit of item 1, taken from the input type.
         If setdata(DevNo, 51) = 2 Then
             LblTs(52).Text = "%"
             LblTs(53).Text = "%"
         Else
-            LblTs(52).Text = My.Resources.msg091  '"%"
-            LblTs(53).Text = My.Resources.msg091  '"%"
+            LblTs(52).Text = LblTs(1).Text
+            LblTs(53).Text = LblTs(1).Text
         End If
         If setdata(DevNo, 55) = 0 Then '余分に書かれていたため、0の時と１の時が逆に表示されていたのを修正
             LblTs(56).Text = My.Resources.msg273
