@@ -17,6 +17,7 @@ Partial Public Class MainDisp
         Dim i, j, t As Integer
         Dim g As System.Drawing.Graphics
         g = PictureBox1.CreateGraphics
+        g.Dispose()
 
         ' j is the last segment end index drawn in this pass. With Dotcount 0 it stays 0, and
         ' since t = 0 is skipped no segment is drawn.
