@@ -352,11 +352,11 @@ Public Class SubDisp_AllLoadSave
                                     ' a declined NAK, clears it and ends the whole load.
                                     BLoadok = True
                                     ' These go first. 16 and 81 run with the longer timeout set in
-                                    ' CopyPara. CopyPara only ever clears BLoadok, so a refusal
-                                    ' here is caught by the check in the loop below.
+                                    ' CopyPara. CopyPara only ever clears BLoadok; once it is False,
+                                    ' nothing more is sent and the check in the loop ends the load.
                                     CopyPara(i, 16)
-                                    CopyPara(i, 81)
-                                    CopyPara(i, 51)
+                                    If BLoadok Then CopyPara(i, 81)
+                                    If BLoadok Then CopyPara(i, 51)
                                     For j = 0 To UBound(wdata)
                                         ' An empty branch skips the entry. 141–143 and 155–157
                                         ' need RD_VER_number 3 or above. 44, 45, 109 and 110 need
@@ -369,7 +369,7 @@ Public Class SubDisp_AllLoadSave
 
                                         ElseIf verpt < 1002 And wdata(j) > 110 Then
 
-                                        Else
+                                        ElseIf BLoadok Then
                                             Call CopyPara(i, wdata(j))
                                         End If
                                         If BLoadok = False Then
