@@ -297,12 +297,12 @@ NextLoop:
 
                 ' A version mismatch only warns. Yes continues the copy.
                 If RD_VER_number(DevCh2) <> RD_VER_number(DevCh) Or RD_RVER_number(DevCh2) <> RD_RVER_number(DevCh) Then
-                    Ans = MsgBox(My.Resources.msg702, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.msg007)
+                    Ans = MsgBox(My.Resources.msg702, MsgBoxStyle.Critical + MsgBoxStyle.YesNo, My.Resources.msg007)
                     If Ans <> MsgBoxResult.Yes Then Exit Sub
                 End If
 
                 If FunBlockChk(DevCh, DevCh2) <> 0 Then
-                    Ans = MsgBox(My.Resources.msg708, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.msg007)
+                    Ans = MsgBox(My.Resources.msg708, MsgBoxStyle.Critical + MsgBoxStyle.YesNo, My.Resources.msg007)
                     If Ans <> MsgBoxResult.Yes Then Exit Sub
                 End If
 
