@@ -56,7 +56,7 @@ Public Class MonitoringTests
 
     <Fact>
     Public Sub BarGraphsShowScaleValueAndBarHeight()
-        Controllers("0 1", Regs(0, &H80, 200, &H90, 400) & Regs(1, &H80, 100))
+        Controllers("0 1 2", Regs(0, &H80, 200, &H90, 400) & Regs(1, &H80, 100) & Regs(2, &H13, 3, &H80, 400))
         Start(Sub()
                   Main.RBtnBargraph.PerformClick()
                   ' Pairs: the bars are 130 high, so 200 and 400 of 0..1000 are 26 and 52.
@@ -72,6 +72,9 @@ Public Class MonitoringTests
                       Assert.Equal(New Object() {"01", "1000", "0", 15, 164},
                                    New Object() {.GroupBox1.Text, .LMax.Text, .LMin.Text, .LBar.Height, .LBar.Bottom})
                   End With
+                  ' Three decimals: 0.400 of 0.000..1.000 is 60.
+                  RunUntil(Function() Main.BGraph(2).LCrtVal.Text = "0.400")
+                  Assert.Equal(New Object() {"1.000", "0.000", 60}, New Object() {Main.BGraph(2).LMax.Text, Main.BGraph(2).LMin.Text, Main.BGraph(2).LBar.Height})
               End Sub)
     End Sub
 
@@ -282,11 +285,11 @@ Public Class MonitoringTests
     <Fact>
     Public Sub OverAndUnderRangeShowDashesAndAFullOrEmptyBar()
         ' Unit 0 status over, unit 1 status 2 under, unit 2 PV 1200 above its 1100, unit 3 PV -20
-        ' below its -10.
-        Controllers("0 1 2 3", Regs(0, &H80, 500, &H83, &H200) & Regs(1, &H80, 500, &H87, &H20) & Regs(2, &H80, 1200) & Regs(3, &H80, -20))
+        ' below its -10, unit 4 PV 950 above the 900 of input type 13.
+        Controllers("0 1 2 3 4", Regs(0, &H80, 500, &H83, &H200) & Regs(1, &H80, 500, &H87, &H20) & Regs(2, &H80, 1200) & Regs(3, &H80, -20) & Regs(4, &H10, 13, &H80, 950))
         Start(Sub()
                   Main.RBtnChannel1.PerformClick()
-                  RunUntil(Function() Enumerable.Range(0, 4).All(Function(r) Cell(r, 2) = "-----") AndAlso
+                  RunUntil(Function() Enumerable.Range(0, 5).All(Function(r) Cell(r, 2) = "-----") AndAlso
                                    Main.DataGridView1.Rows(0).Cells(MainDisp.UP).Style.BackColor = Hedar.co1 AndAlso
                                    Main.DataGridView1.Rows(1).Cells(MainDisp.DOWN).Style.BackColor = Hedar.co2)
                   Main.RBtnBargraph.PerformClick()

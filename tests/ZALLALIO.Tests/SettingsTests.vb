@@ -414,6 +414,18 @@ Public Class SettingsTests
                   Using Answer(shown, Nothing, nak)
                       Forms.SubDisp_Copy.BtnExe.PerformClick()
                   End Using
+
+                  ' A load, of one unit or of all, sends nothing more once item 16's refusal is declined.
+                  s.UnitToolStripMenuItem.PerformClick()
+                  s.UnitsToolStripMenuItem.PerformClick()
+                  For Each buttons() As Button In {({Forms.SubDisp_LoadSave.BtnSave, Forms.SubDisp_LoadSave.BtnLoad}), ({Forms.SubDisp_AllLoadSave.BtnSave, Forms.SubDisp_AllLoadSave.BtnLoad})}
+                      Using Answer(New List(Of String), TempFile("settings-nak.wdf"), nak, Hedar.Chname(0) & ": " & nak)
+                          buttons(0).PerformClick()
+                          comm.Writes.Clear()
+                          buttons(1).PerformClick()
+                      End Using
+                      Assert.Equal({"0010 2500"}, comm.Writes)
+                  Next
               End Sub)
         Assert.Equal({ZALLALIO.My.Resources.Resources.msg027, nak, ZALLALIO.My.Resources.Resources.msg703}, shown)
     End Sub
