@@ -1,4 +1,4 @@
-' Monitoring in the main window (issue 4): the list, bar graphs, unit detail, polling, alarm
+' Monitoring in the main window: the list, bar graphs, unit detail, polling, alarm
 ' history, mail on alarms, unit names, user units and the about box, each run from Sub Main
 ' against the Shinkocomm stand-in with the registers given here.
 Public Class MonitoringTests

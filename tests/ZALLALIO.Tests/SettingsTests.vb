@@ -1,4 +1,4 @@
-' The parameter-setting jobs (issue 6) run from Sub Main against the Shinkocomm stand-in and in
+' The parameter-setting jobs run from Sub Main against the Shinkocomm stand-in and in
 ' demo mode, then the rules they rest on: the dialogs' range and decimals, Makeranges and
 ' RangesChkTest, the .wdf header checks on load, and the handling of a write's reply.
 Public Class SettingsTests

@@ -1,4 +1,4 @@
-' Issue 3: the start-up dialogs and the controllers' scan, run from Sub Main through the
+' The start-up dialogs and the controllers' scan, run from Sub Main through the
 ' Shinkocomm stand-in, answering the dialogs as a user would.
 Public Class StartupTests
     Inherits FirstRun

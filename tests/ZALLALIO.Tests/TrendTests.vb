@@ -1,4 +1,4 @@
-' Trend chart, logging, CSV export of the parameters and printing (issue 5), each run from the
+' Trend chart, logging, CSV export of the parameters and printing, each run from the
 ' program's start with the Shinkocomm stand-in or in demo mode.
 Public Class TrendTests
     Inherits FirstRun
