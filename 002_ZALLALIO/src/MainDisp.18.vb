@@ -15,10 +15,7 @@ Partial Public Class MainDisp
     ''' </summary>
     Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         Dim i, j, t As Integer
-        Dim g As System.Drawing.Graphics
         Dim linePen As System.Drawing.Pen
-        g = PictureBox1.CreateGraphics
-        g.Dispose()
 
         ' j is the last segment end index drawn in this pass. With Dotcount 0 it stays 0, and
         ' since t = 0 is skipped no segment is drawn.

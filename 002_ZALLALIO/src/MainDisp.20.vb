@@ -20,8 +20,6 @@ Partial Public Class MainDisp
     Public Sub Logging()
         Dim e As Integer
         Dim fileNo As Integer
-        Dim g As System.Drawing.Graphics = PictureBox1.CreateGraphics
-        g.Dispose()
         ' CNT is never assigned in this method, so it stays 0. Any channel whose update number is
         ' 0 or less is logged as an empty field instead of a value, in both the first and the
         ' appended rows.

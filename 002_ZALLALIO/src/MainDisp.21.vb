@@ -35,10 +35,6 @@ Partial Public Class MainDisp
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
     Private Sub TimerChart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerChart.Tick
-        ' graphics area of PictureBox1
-        Dim g = PictureBox1.CreateGraphics()
-        g.Dispose()
-
         Hedar.nowtim_H = DateTime.Now.Hour
         Hedar.nowtim_H = Hedar.nowtim_H * 3600
         Hedar.nowtim_M = DateTime.Now.Minute
