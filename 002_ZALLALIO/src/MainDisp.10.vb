@@ -17,7 +17,7 @@ Partial Public Class MainDisp
         ' error can leave some labels or colors showing the previous refresh.
         On Error GoTo Err_exit
         
-        CType(HEDAR.STDCom, Shinkocomm._STDComm).EventsCheck = True
+        HEDAR.STDCom.EventsCheck = True
 
 		'ú³Ϊζ\¦
 		LblCH1PV.TextAlign = System.Drawing.ContentAlignment.MiddleRight

@@ -54,13 +54,13 @@ Partial Public Class MainDisp
                 TYdata = STDCom.RWcomm(SCh, " ", " ", "0000", "", CShort(3))
                 ' The reply field is read as hexadecimal, so "0010" gives 16. Only a value of 1526
                 ' goes on to the version check.
-                RD_PRS_number = Val("&H" & STDCom.GetNData(TYdata, CShort(1)))
+                RD_PRS_number = Val("&H" & STDCom.GetNData(TYdata, 1))
                 If RD_PRS_number = 1526 Then
                     SCh = Chr(32 + ReDevNo)
                     TYdata = STDCom.RWcomm(SCh, " ", " ", "00A0", "", CShort(3))
                     'Ver2.2.2.0
-                    RD_VER_number(ReDevNo) = Val("&H" & Mid(STDCom.GetNData(TYdata, CShort(1)), 1, 2))
-                    RD_RVER_number(ReDevNo) = Val("&H" & Mid(STDCom.GetNData(TYdata, CShort(1)), 3, 2))
+                    RD_VER_number(ReDevNo) = Val("&H" & Mid(STDCom.GetNData(TYdata, 1), 1, 2))
+                    RD_RVER_number(ReDevNo) = Val("&H" & Mid(STDCom.GetNData(TYdata, 1), 3, 2))
                     If RD_VER_number(ReDevNo) = 1 Or RD_VER_number(ReDevNo) = 2 Or RD_VER_number(ReDevNo) = 3 Then
                         ReadFN = Dir("Devicechk.dat", vbNormal) 'Ver252
                         Devicechk(ReDevNo) = 1

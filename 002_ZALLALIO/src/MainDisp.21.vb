@@ -469,7 +469,7 @@ Partial Public Class MainDisp
                         'Display range 2013.03.15
                         Call ScaleDisp()
 
-                        Hedar.TaneiN(Hedar.SelCh, LblTs, CShort(1), LblTani, LblTani2)
+                        Hedar.TaneiN(Hedar.SelCh, LblTs, 1, LblTani, LblTani2)
                         Call ItemDisplay1(Hedar.SelCh)
                         Call ItemDisplay3(Hedar.SelCh)
                         Call CH1Display()      'display ch1
