@@ -15,7 +15,6 @@ Partial Public Class MainDisp
     ''' </summary>
     Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         Dim i, j, t As Integer
-        Dim linePen As System.Drawing.Pen
 
         ' j is the last segment end index drawn in this pass. With Dotcount 0 it stays 0, and
         ' since t = 0 is skipped no segment is drawn.
@@ -103,9 +102,7 @@ Partial Public Class MainDisp
                                 ' A True in Dotcount_flg1 at index t leaves the segment ending at
                                 ' t undrawn, so the line shows a gap there.
                                 If Dotcount_flg1(i, t) <> True Then                          '###0088
-                                    linePen = New System.Drawing.Pen(CH1PVco(i))
-                                    e.Graphics.DrawLine(linePen, CH1PVX1(i, (t - 1)), CH1PVY1(i, (t - 1)), CH1PVX2(i, t), CH1PVY2(i, t))
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH1PVco(i), CH1PVX1(i, (t - 1)), CH1PVY1(i, (t - 1)), CH1PVX2(i, t), CH1PVY2(i, t))
                                 End If
                             End If
                         Next t
@@ -163,9 +160,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                        '###0088
                             If t <> 0 Then                                                  '###0088  2008.12.12
                                 If Dotcount_flg2(i, t) <> True Then                          '###0088
-                                    linePen = New System.Drawing.Pen(CH1SVco(i))
-                                    e.Graphics.DrawLine(linePen, CH1SVX1(i, (t - 1)), CH1SVY1(i, (t - 1)), CH1SVX2(i, t), CH1SVY2(i, t))                       '###0088
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH1SVco(i), CH1SVX1(i, (t - 1)), CH1SVY1(i, (t - 1)), CH1SVX2(i, t), CH1SVY2(i, t))                       '###0088
                                 End If
                             End If
                         Next t
@@ -214,9 +209,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                                    '2008.12.12
                             If t <> 0 Then                                                       '2008.12.12
                                 If Dotcount_flg3(i, t) <> True Then                          '2008.12.19
-                                    linePen = New System.Drawing.Pen(CH1MVco(i))
-                                    e.Graphics.DrawLine(linePen, CH1MVX1(i, (t - 1)), CH1MVY1(i, (t - 1)), CH1MVX2(i, t), CH1MVY2(i, t))
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH1MVco(i), CH1MVX1(i, (t - 1)), CH1MVY1(i, (t - 1)), CH1MVX2(i, t), CH1MVY2(i, t))
                                 End If
                             End If
                         Next t
@@ -266,9 +259,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                                    '2008.12.12
                             If t <> 0 Then                                                       '2008.12.12
                                 If Dotcount_flg4(i, t) <> True Then                          '2008.12.19
-                                    linePen = New System.Drawing.Pen(CH1MV2co(i))
-                                    e.Graphics.DrawLine(linePen, CH1MVX3(i, (t - 1)), CH1MVY3(i, (t - 1)), CH1MVX4(i, t), CH1MVY4(i, t))
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH1MV2co(i), CH1MVX3(i, (t - 1)), CH1MVY3(i, (t - 1)), CH1MVX4(i, t), CH1MVY4(i, t))
                                 End If
                             End If
                         Next t
@@ -322,9 +313,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                        '2008.12.12
                             If t <> 0 Then                                                  '2008.12.12
                                 If Dotcount_flg5(i, t) <> True Then                          '2008.12.19
-                                    linePen = New System.Drawing.Pen(CH2PVco(i))
-                                    e.Graphics.DrawLine(linePen, CH2PVX1(i, (t - 1)), CH2PVY1(i, (t - 1)), CH2PVX2(i, t), CH2PVY2(i, t))                       'MWスケーリング
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH2PVco(i), CH2PVX1(i, (t - 1)), CH2PVY1(i, (t - 1)), CH2PVX2(i, t), CH2PVY2(i, t))                       'MWスケーリング
                                 End If
                             End If
                         Next t
@@ -373,9 +362,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                             '2008.12.12
                             If t <> 0 Then                                                       '2008.12.12
                                 If Dotcount_flg6(i, t) <> True Then                          '###0088
-                                    linePen = New System.Drawing.Pen(CH2SVco(i))
-                                    e.Graphics.DrawLine(linePen, CH2SVX1(i, (t - 1)), CH2SVY1(i, (t - 1)), CH2SVX2(i, t), CH2SVY2(i, t))
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH2SVco(i), CH2SVX1(i, (t - 1)), CH2SVY1(i, (t - 1)), CH2SVX2(i, t), CH2SVY2(i, t))
                                 End If
                             End If
                         Next t
@@ -424,9 +411,7 @@ Partial Public Class MainDisp
                         For t = 0 To j Step 1                                      '2008.12.12
                             If t <> 0 Then                                                       '2008.12.12
                                 If Dotcount_flg7(i, t) <> True Then                          '###0088
-                                    linePen = New System.Drawing.Pen(CH2MVco(i))
-                                    e.Graphics.DrawLine(linePen, CH2MVX1(i, (t - 1)), CH2MVY1(i, (t - 1)), CH2MVX2(i, t), CH2MVY2(i, t))
-                                    linePen.Dispose()
+                                    DrawSegment(e.Graphics, CH2MVco(i), CH2MVX1(i, (t - 1)), CH2MVY1(i, (t - 1)), CH2MVX2(i, t), CH2MVY2(i, t))
                                 End If
                             End If
                         Next t
@@ -463,45 +448,31 @@ Partial Public Class MainDisp
                 For t = 0 To Dotcount - 1 Step 1
                     If t <> 0 Then                                                          '###0088
                         If CH1PVCheck(i) = 1 And restartflg1 = False AndAlso Dotcount_flg1(i, t) <> True Then      '###0088
-                            linePen = New System.Drawing.Pen(CH1PVco(i))
-                            e.Graphics.DrawLine(linePen, CH1PVX1(i, (t - 1)), CH1PVY1(i, (t - 1)), CH1PVX2(i, t), CH1PVY2(i, t))                       '###0088
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH1PVco(i), CH1PVX1(i, (t - 1)), CH1PVY1(i, (t - 1)), CH1PVX2(i, t), CH1PVY2(i, t))                       '###0088
                         End If
 
                         If CH1SVCheck(i) = 1 And restartflg2 = False AndAlso Dotcount_flg2(i, t) <> True Then                                                 '###0088
-                            linePen = New System.Drawing.Pen(CH1SVco(i))
-                            e.Graphics.DrawLine(linePen, CH1SVX1(i, (t - 1)), CH1SVY1(i, (t - 1)), CH1SVX2(i, t), CH1SVY2(i, t))                       '###0088
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH1SVco(i), CH1SVX1(i, (t - 1)), CH1SVY1(i, (t - 1)), CH1SVX2(i, t), CH1SVY2(i, t))                       '###0088
                         End If
 
                         If CH1MVCheck(i) = 1 And restartflg3 = False AndAlso Dotcount_flg3(i, t) <> True Then                                                 '###0088
-                            linePen = New System.Drawing.Pen(CH1MVco(i))
-                            e.Graphics.DrawLine(linePen, CH1MVX1(i, (t - 1)), CH1MVY1(i, (t - 1)), CH1MVX2(i, t), CH1MVY2(i, t))                       '###0088
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH1MVco(i), CH1MVX1(i, (t - 1)), CH1MVY1(i, (t - 1)), CH1MVX2(i, t), CH1MVY2(i, t))                       '###0088
                         End If
 
                         If CH1MV2Check(i) = 1 And restartflg4 = False AndAlso Dotcount_flg4(i, t) <> True Then                                                 '###0088
-                            linePen = New System.Drawing.Pen(CH1MV2co(i))
-                            e.Graphics.DrawLine(linePen, CH1MVX3(i, (t - 1)), CH1MVY3(i, (t - 1)), CH1MVX4(i, t), CH1MVY4(i, t))                       '###0088
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH1MV2co(i), CH1MVX3(i, (t - 1)), CH1MVY3(i, (t - 1)), CH1MVX4(i, t), CH1MVY4(i, t))                       '###0088
                         End If
 
                         If CH2PVCheck(i) = 1 And restartflg5 = False AndAlso Dotcount_flg5(i, t) <> True Then                                                 '###0088
-                            linePen = New System.Drawing.Pen(CH2PVco(i))
-                            e.Graphics.DrawLine(linePen, CH2PVX1(i, (t - 1)), CH2PVY1(i, (t - 1)), CH2PVX2(i, t), CH2PVY2(i, t))                       '###0088
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH2PVco(i), CH2PVX1(i, (t - 1)), CH2PVY1(i, (t - 1)), CH2PVX2(i, t), CH2PVY2(i, t))                       '###0088
                         End If
 
                         If CH2SVCheck(i) = 1 And restartflg6 = False AndAlso Dotcount_flg6(i, t) <> True Then
-                            linePen = New System.Drawing.Pen(CH2SVco(i))
-                            e.Graphics.DrawLine(linePen, CH2SVX1(i, (t - 1)), CH2SVY1(i, (t - 1)), CH2SVX2(i, t), CH2SVY2(i, t))
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH2SVco(i), CH2SVX1(i, (t - 1)), CH2SVY1(i, (t - 1)), CH2SVX2(i, t), CH2SVY2(i, t))
                         End If
 
                         If CH2MVCheck(i) = 1 And restartflg7 = False AndAlso Dotcount_flg7(i, t) <> True Then
-                            linePen = New System.Drawing.Pen(CH2MVco(i))
-                            e.Graphics.DrawLine(linePen, CH2MVX1(i, (t - 1)), CH2MVY1(i, (t - 1)), CH2MVX2(i, t), CH2MVY2(i, t))
-                            linePen.Dispose()
+                            DrawSegment(e.Graphics, CH2MVco(i), CH2MVX1(i, (t - 1)), CH2MVY1(i, (t - 1)), CH2MVX2(i, t), CH2MVY2(i, t))
                         End If
                     End If
                 Next t

@@ -24,7 +24,6 @@ Partial Public Class MainDisp
         '描画領域を取得します
         Dim g As Graphics = Me.PictureBox1.CreateGraphics
         Dim i As Integer
-        Dim linePen As System.Drawing.Pen = Nothing
 
         'スケール
         Static dotcanmeno As Integer = 1
@@ -148,25 +147,21 @@ Partial Public Class MainDisp
                                     '起動ignor
                                     If Hedar.updateNo_PV1(i) >= dotcanmeno And TraceExPV1(i) >= 2 Then
                                         '線を描く
-                                        linePen = New System.Drawing.Pen(Hedar.CH1PVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g, Hedar.CH1PVco(i),
                                                               Hedar.CH1PVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1PVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         'Dotcount_flgは、描画していいか否か
                                         '既に描画されていればfalseとしておく
                                         Hedar.Dotcount_flg1(i, Hedar.Dotcount) = False
                                     Else
                                         '初回描画
-                                        linePen = New System.Drawing.Pen(Hedar.CH1PVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g, Hedar.CH1PVco(i),
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1PVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         ' Without a joinable previous point, only a zero-length
                                         ' segment at the new point is drawn. The flag stays True,
                                         ' so this tick counts as not drawn.
@@ -264,25 +259,21 @@ Partial Public Class MainDisp
 
                                     If Hedar.updateNo_SV1(i) >= dotcanmeno And TraceExSV1(i) >= 2 Then
                                         '起動ignor
-                                        linePen = New System.Drawing.Pen(Hedar.CH1SVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g, Hedar.CH1SVco(i),
                                                               Hedar.CH1SVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1SVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         'Dotcount_flgは、描画していいか否か
                                         '既に描画されていればfalseとしておく
                                         Hedar.Dotcount_flg2(i, Hedar.Dotcount) = False
                                     Else
                                         '初回描画
-                                        linePen = New System.Drawing.Pen(Hedar.CH1SVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g, Hedar.CH1SVco(i),
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1SVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg2(i, Hedar.Dotcount) = True
                                     End If
                                 Else
@@ -355,13 +346,11 @@ Partial Public Class MainDisp
                                     If Hedar.updateNo_MV1(i) >= dotcanmeno And
                                        TraceExMV1(i) >= 2 Then
                                         '起動ignor
-                                        linePen = New System.Drawing.Pen(Hedar.CH1MVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g, Hedar.CH1MVco(i),
                                                               Hedar.CH1MVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVX2(i, Hedar.Dotcount),
                                                               Hedar.CH1MVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg3(i, Hedar.Dotcount) = False
                                     Else
                                         ' For MV no point is drawn when the segment cannot be
@@ -436,14 +425,12 @@ Partial Public Class MainDisp
                                     End If
                                     If Hedar.updateNo_MV2(i) >= dotcanmeno And TraceExMV2(i) >= 2 Then
                                         '起動ignor
-                                        linePen = New System.Drawing.Pen(
-                                                              Hedar.CH1MV2co(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g,
+                                                              Hedar.CH1MV2co(i),
                                                               Hedar.CH1MVX3(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVY3(i, Hedar.Dotcount - 1),
                                                               Hedar.CH1MVX4(i, Hedar.Dotcount),
                                                               Hedar.CH1MVY4(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg4(i, Hedar.Dotcount) = False
                                     Else
                                         Hedar.Dotcount_flg4(i, Hedar.Dotcount) = True
@@ -521,24 +508,20 @@ Partial Public Class MainDisp
 
                                     If Hedar.updateNo_PV2(i) >= dotcanmeno And TraceExPV2(i) >= 2 Then
                                         '起動ignor
-                                        linePen = New System.Drawing.Pen(
-                                                              Hedar.CH2PVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g,
+                                                              Hedar.CH2PVco(i),
                                                               Hedar.CH2PVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2PVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg5(i, Hedar.Dotcount) = False
                                     Else
-                                        linePen = New System.Drawing.Pen(
-                                                              Hedar.CH2PVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g,
+                                                              Hedar.CH2PVco(i),
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2PVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg5(i, Hedar.Dotcount) = True
                                     End If
                                     '  既に描画されていればfalseとしておく
@@ -621,24 +604,20 @@ Partial Public Class MainDisp
                                     End If
                                     If Hedar.updateNo_SV2(i) >= dotcanmeno And TraceExSV2(i) >= 2 Then
                                         '起動ignor
-                                        linePen = New System.Drawing.Pen(
-                                                              Hedar.CH2SVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g,
+                                                              Hedar.CH2SVco(i),
                                                               Hedar.CH2SVX1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2SVY1(i, Hedar.Dotcount - 1),
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg6(i, Hedar.Dotcount) = False
                                     Else
-                                        linePen = New System.Drawing.Pen(
-                                                              Hedar.CH2SVco(i))
-                                        g.DrawLine(linePen,
+                                        DrawSegment(g,
+                                                              Hedar.CH2SVco(i),
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVX2(i, Hedar.Dotcount),
                                                               Hedar.CH2SVY2(i, Hedar.Dotcount))
-                                        linePen.Dispose()
                                         Hedar.Dotcount_flg6(i, Hedar.Dotcount) = True
                                     End If
                                 Else
@@ -721,14 +700,12 @@ Partial Public Class MainDisp
                                         End If
                                         If Hedar.updateNo_MV2(i) >= dotcanmeno And TraceExMV2(i) >= 2 Then
                                             '起動ignor
-                                            linePen = New System.Drawing.Pen(
-                                                                  Hedar.CH2MVco(i))
-                                            g.DrawLine(linePen,
+                                            DrawSegment(g,
+                                                                  Hedar.CH2MVco(i),
                                                                   Hedar.CH2MVX1(i, Hedar.Dotcount - 1),
                                                                   Hedar.CH2MVY1(i, Hedar.Dotcount - 1),
                                                                   Hedar.CH2MVX2(i, Hedar.Dotcount),
                                                                   Hedar.CH2MVY2(i, Hedar.Dotcount))
-                                            linePen.Dispose()
                                             Hedar.Dotcount_flg7(i, Hedar.Dotcount) = False
                                         Else
                                             Hedar.Dotcount_flg7(i, Hedar.Dotcount) = True
@@ -855,9 +832,17 @@ TraceErr:
                 Hedar.LogErrflg = False
             End If
         End If
-        If linePen IsNot Nothing Then linePen.Dispose()
         g.Dispose()
 
+    End Sub
+
+    ''' <summary>
+    ''' Draws one trend segment in the given colour with a pen of its own, disposed once drawn.
+    ''' </summary>
+    Private Sub DrawSegment(ByVal g As Graphics, ByVal co As Color, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
+        Using linePen As New Pen(co)
+            g.DrawLine(linePen, x1, y1, x2, y2)
+        End Using
     End Sub
 
 
