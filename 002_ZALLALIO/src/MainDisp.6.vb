@@ -267,8 +267,8 @@ Partial Public Class MainDisp
                     End If
                 End If
 
-                ' 計測中？ ch2 Low Limit
-                If (MonCH2STATUS(devno) And &H1) = &H1 Then
+                ' 計測中？ ch1 OUT2: CH2 status bit 0 in the OUT1/OUT2 layout, as the list shows it
+                If (MonCH2STATUS(devno) And &H1) = &H1 And (MonCNTBLK1(devno) And 1) = 1 And (MonCNTBLK1(devno) And 2) = 0 Then
                     If ErrSW(devno, 7) = 0 Then
                         If MailSelect(4) = 1 Then
                             SetMinute = SetMinute & My.Resources.Mailmsg031 & Chname(devno) & vbCrLf
@@ -483,8 +483,8 @@ Partial Public Class MainDisp
                     End If
                 End If
 
-                ' 計測中？ ch2 高速吸引
-                If (MonCH2STATUS(devno) And &H1) = &H1 Then
+                ' 計測中？ ch2 OUT1: CH2 status bit 0 in any other layout
+                If (MonCH2STATUS(devno) And &H1) = &H1 And ((MonCNTBLK1(devno) And 1) = 0 Or (MonCNTBLK1(devno) And 2) = 2) Then
                     If ErrSW(devno, UP) = 0 Then
                         If MailSelect(DOWN) = 1 Then
                             SetMinute = SetMinute & My.Resources.Mailmsg031 & Chname(devno) & vbCrLf

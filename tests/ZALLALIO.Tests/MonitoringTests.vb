@@ -246,7 +246,8 @@ Public Class MonitoringTests
             New Object() {Hedar.MonCH1STATUS, &H2000, Hedar.MAILCH1AT, 6},
             New Object() {Hedar.MonCH1STATUS2, &H2, Hedar.MAILCH1A12, 51},
             New Object() {Hedar.MonCH2STATUS, &H80, Hedar.MAILCH2HB, 11},
-            New Object() {Hedar.MonCH2STATUS2, &H8, Hedar.MAILCH2A24, 57}}
+            New Object() {Hedar.MonCH2STATUS2, &H8, Hedar.MAILCH2A24, 57},
+            New Object() {Hedar.MonCH2STATUS, &H1, Hedar.MAILCH2OUT1, 15}}
         Using smtp As New SmtpListener()
             Controllers("0", Regs(0))
             Start(Sub()
@@ -278,6 +279,11 @@ Public Class MonitoringTests
                           Assert.Equal(0, smtp.Messages.Count)
                       Next
                       Assert.Equal(cases.Length * 4, Hedar.ALMCnt)
+                      ' In the OUT1/OUT2 layout the same CH2 bit is CH1's OUT2 alone.
+                      Hedar.MonCNTBLK1(0) = 1
+                      Hedar.MonCH2STATUS(0) = 1
+                      Main.MailHistory()
+                      Assert.Equal(New Object() {cases.Length * 4 + 1, Res("Mailmsg008")}, {Hedar.ALMCnt, Hedar.AlarmHistory(3, Hedar.ALMCnt - 1)})
                   End Sub)
         End Using
     End Sub
