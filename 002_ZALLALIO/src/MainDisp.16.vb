@@ -201,7 +201,7 @@ Partial Public Class MainDisp
     ''' <summary>
     ''' Sets addtim to the time of day, in seconds since midnight, when the next sample is due: now
     ''' plus the Lbl_T2 interval, wrapped once at 86400. At 23:59:50 (86390) with a 30 s interval,
-    ''' addtim becomes 20.
+    ''' addtim becomes 20, and timeflg2 records the wrap.
     ''' </summary>
     Public Sub Next_time_make() '毎秒できる処理
         Nextadd = CInt(Val(Lbl_T2.Text))
@@ -212,6 +212,7 @@ Partial Public Class MainDisp
         nowtim_S = DateTime.Now.Second
         nowtime = nowtim_H + nowtim_M + nowtim_S ''秒に変換
         addtim = nowtime + Nextadd
+        timeflg2 = addtim > 86399
         If addtim > 86399 Then addtim = addtim - 86400 '86400
     End Sub
 #End Region

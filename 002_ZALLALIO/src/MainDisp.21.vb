@@ -69,18 +69,22 @@ Partial Public Class MainDisp
             '------------------------------------
             '一巡目が１２時をまたいだ状態（２巡目）
             '------------------------------------
-            If Hedar.timeflg2 = False Then
-                ' With timeflg2 False, the due second was missed. The next target is counted from
-                ' now, and this tick still runs the step.
+            If Hedar.timeflg2 = False Or Hedar.nowtime < Hedar.addtim + 86400 - Hedar.Nextadd Then
+                ' With timeflg2 False, or with a wrapped target and a clock earlier than the second
+                ' that set it (midnight has passed), the due second was missed. The next target is
+                ' counted from now, and this tick still runs the step.
                 Hedar.addtim = Hedar.nowtime + Hedar.Nextadd
                 If Hedar.addtim > 86399 Then
                     Hedar.addtim = Hedar.addtim - 86400
                     Hedar.timeflg2 = True
+                Else
+                    Hedar.timeflg2 = False
                 End If
                 Hedar.timeflg1 = True
             Else
                 ' With timeflg2 True, addtim is a wrapped time after midnight, so a smaller addtim
-                ' only means midnight has not yet passed. Wait.
+                ' with the clock still at or after the second that set it means midnight has not
+                ' yet passed. Wait.
                 Hedar.timeflg1 = False
                 Exit Sub
             End If

@@ -181,6 +181,12 @@ Public Class TrendTests
                   ' Scale 0..400 on 250 px: a value v is drawn (400 - v) / 1.6 from the top.
                   Assert.Equal({125.0F, 62.5F, 156.25F}, {Hedar.CH1PVY2(0, 4), Hedar.CH1PVY2(1, 4), Hedar.CH1SVY2(0, 4)})
                   Assert.Equal({False, False, False}, {Hedar.Dotcount_flg1(0, 4), Hedar.Dotcount_flg1(1, 4), Hedar.Dotcount_flg2(0, 4)})
+                  ' A target wrapped past midnight whose second the timer missed after midnight: the
+                  ' next tick takes the step.
+                  Dim steps As Integer = Hedar.Dotcount
+                  Hedar.addtim = Now.Hour * 3600 + Now.Minute * 60 + Now.Second - 2
+                  Hedar.timeflg2 = True
+                  RunUntil(Function() Hedar.Dotcount > steps)
                   m.CmdTrace.PerformClick()
                   Assert.Equal({Res("msg494"), Res("Tracemsg004")}, {m.CmdTrace.Text, m.LblTraceMsg.Text})
                   Assert.False(m.TimerChart.Enabled)
